@@ -574,7 +574,7 @@ Public Class Form24
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim Form7 As New Form7
+        Dim Form7 As New Form6
         Form7.gsInfo = selectfo
         Form7.Show()
     End Sub
@@ -782,13 +782,13 @@ Public Class Form24
     End Sub
 
     Private Sub 書籍フォルダーの追加ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 書籍フォルダーの追加ToolStripMenuItem.Click
-        Dim Form16 As New Form16
+        Dim Form16 As New Form14
         Form16.Show()
     End Sub
 
     Private Sub ＯＣＲ情報の取り込みToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ＯＣＲ情報の取り込みToolStripMenuItem.Click
 
-        Dim Form7 As New Form7
+        Dim Form7 As New Form6
         Dim stridx() As String
         ' stridx(0) is the index file name up to its first "_", used as the document name in
         ' "name_i".

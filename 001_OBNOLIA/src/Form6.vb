@@ -492,7 +492,7 @@ Public Class Form6
                             Else
 
                                 Try
-                                    If (iLayout.Attribute = IdrEngine.RegionType.ILS_REGION_IMAGE) Then
+                                    If (iLayout.Attribute = IdrEngine.RegionType.TY_IMAGE) Then
                                         ' もしイメージエリアに登録されて
 
                                     End If

@@ -25,7 +25,6 @@ Public Class Form9
 
     Private Sub Form9_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim f2 As New Form2
         Button1.Visible = True
         Label4.Visible = True
         Label6.Visible = True

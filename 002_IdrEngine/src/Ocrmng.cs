@@ -145,6 +145,14 @@ internal class Ocrmng
     public static extern int IDRSetLanguageCS(long lang);
 
     /// <summary>
+    /// Colour handling of the image given to the partial recognition call.
+    /// </summary>
+    internal enum IDR_CODE_COLOR
+    {
+        IDR_COLOR_RGB = 0
+    };
+
+    /// <summary>
     /// Must keep the native field order. charInf and dwEffects are bit fields whose layout is
     /// decided by the native side.
     /// </summary>

@@ -16,6 +16,16 @@ namespace IdrEngine
 		private string m_strPatternDic;			//ユーザ文字認識辞書
 		private string m_strPostDic;			//ユーザ後処理辞書
 		internal bool bBusy;					// Lock用の変数
+
+		/// <summary>
+		/// Return codes compared with the native int results; 0 is IdrEngine.ErrorCode.IDR_ERROR_NORMAL.
+		/// </summary>
+		internal static class ErrorCode
+		{
+			internal const int IDR_SUCCESS = (int)IdrEngine.ErrorCode.IDR_ERROR_NORMAL;
+			internal const IdrEngine.ErrorCode IDR_ERROR_PARAMETER = IdrEngine.ErrorCode.IDR_ERROR_PARAMETER;
+			internal const IdrEngine.ErrorCode IDR_ERROR_SAVEIMAGE = IdrEngine.ErrorCode.IDR_ERROR_SAVEIMAGE;
+		}
 		
         internal Engine(bool hand)
         {
@@ -324,7 +334,7 @@ namespace IdrEngine
 		public RotateDirection AutoRotate()
 		{
 			System.Threading.Monitor.Enter(this);
-			int dir = (int)RotateDirection.IDR_ROTATE_0;
+			int dir = (int)RotateDirection.IDR_ROT_0;
 			int ret = Ocrmng.IDRRotateImageAutoCS(ref dir);
 			if(ret != ErrorCode.IDR_SUCCESS)
 			{
