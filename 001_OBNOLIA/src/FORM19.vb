@@ -251,7 +251,7 @@ Public Class Form19
         Dim strDrive As String
 
         For Each strDrive In System.IO.Directory.GetLogicalDrives
-            objNode = New TreeNode(strDrive.Replace("\", ""), 0, 1)
+            objNode = New TreeNode(strDrive.Replace("\", "").TrimEnd("/"c), 0, 1)
             tvFolders.Nodes.Add(objNode)
             If strDrive.Substring(0, 1) = "C" Then
                 '最初にCを選択

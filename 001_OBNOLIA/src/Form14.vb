@@ -70,7 +70,7 @@ Public Class Form14
         For i = 0 To drives.Length - 1
             Dim drive As String = drives(i)
             '新しいTreeNodeオブジェクトの作成
-            Dim newNode As New TreeNode(drive.Replace("\", ""), 0, 1)
+            Dim newNode As New TreeNode(drive.Replace("\", "").TrimEnd("/"c), 0, 1)
             'TreeViewコントロールに追加("a:\"を"a:"としている。)
             tvFolders.Nodes.Add(newNode)
             If drive.Substring(0, 1) = "C" Then

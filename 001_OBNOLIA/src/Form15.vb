@@ -56,7 +56,7 @@ Public Class Form15
         strDrives = Directory.GetLogicalDrives()
         For Each strDrive In strDrives
             ' "C:\" becomes "C:". AddSubNodes and ListFolderItems add the "\" back.
-            Node = New TreeNode(strDrive.Replace("\", ""), 0, 1)
+            Node = New TreeNode(strDrive.Replace("\", "").TrimEnd("/"c), 0, 1)
             tvFolders.Nodes.Add(Node)
             ' Setting SelectedNode raises AfterSelect during Load, so C: is expanded and its files
             ' listed while the tree is still hidden.

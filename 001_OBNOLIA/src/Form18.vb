@@ -107,7 +107,7 @@ Public Class Form18
         For Each foname In System.IO.Directory.GetLogicalDrives
             ' "C:\" becomes "C:" so that TreeNode.FullPath, joined with "\", gives paths such as
             ' "C:\Data".
-            TN = New TreeNode(foname.Replace("\", ""), 0, 1)
+            TN = New TreeNode(foname.Replace("\", "").TrimEnd("/"c), 0, 1)
             tvFolders.Nodes.Add(TN)
             If (foname.Substring(0, 1) = "C") Then
                 tvFolders.SelectedNode = TN
@@ -122,7 +122,7 @@ Public Class Form18
         Dim TN As TreeNode
 
         For Each drv In System.IO.Directory.GetLogicalDrives
-            TN = New TreeNode(drv.Replace("\", ""), 0, 1)
+            TN = New TreeNode(drv.Replace("\", "").TrimEnd("/"c), 0, 1)
             ListBox1.Items.Add(TN)
         Next
     End Sub

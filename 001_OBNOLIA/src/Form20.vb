@@ -174,7 +174,7 @@ Public Class Form20
         Dim sDrive As String
         Dim NewNode As TreeNode
         For Each sDrive In Directory.GetLogicalDrives()
-            NewNode = New TreeNode(sDrive.Replace("\", ""), 0, 1)
+            NewNode = New TreeNode(sDrive.Replace("\", "").TrimEnd("/"c), 0, 1)
             tvFolders.Nodes.Add(NewNode)
             If (sDrive.Substring(0, 1) = "C") Then
                 tvFolders.SelectedNode = NewNode

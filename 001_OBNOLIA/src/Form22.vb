@@ -94,7 +94,7 @@ Public Class Form22
         For Each DriveLetter As String In IO.Directory.GetLogicalDrives()
             ' The trailing backslash is removed because TreeNode.FullPath joins node texts with
             ' "\"; this way a child path becomes "C:\Folder".
-            Dim Node As New TreeNode(DriveLetter.Replace("\", ""), 0, 1)
+            Dim Node As New TreeNode(DriveLetter.Replace("\", "").TrimEnd("/"c), 0, 1)
             tvFolders.Nodes.Add(Node)
             ' Selecting the C drive node raises AfterSelect, which fills its first level of
             ' subfolders.

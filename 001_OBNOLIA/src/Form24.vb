@@ -89,7 +89,7 @@ Public Class Form24
         Dim ndDisk As TreeNode
 
         For Each fdText In IO.Directory.GetLogicalDrives
-            ndDisk = New TreeNode(fdText.Replace("\", ""), 0, 1)
+            ndDisk = New TreeNode(fdText.Replace("\", "").TrimEnd("/"c), 0, 1)
             tvFolders.Nodes.Add(ndDisk)
             If fdText.Substring(0, 1) = "C" Then
                 tvFolders.SelectedNode = ndDisk
@@ -623,7 +623,7 @@ Public Class Form24
             If j = 1 Then
                 fname9 = newfnam(i)
                 ' Bitmap keeps the file open until Dispose, which runs before the next page.
-                Dim bmp1 As New Bitmap(fname9)
+                Dim bmp1 As New Bitmap(fname9.Replace("\", IO.Path.DirectorySeparatorChar))
                 For Each pItem As System.Drawing.Imaging.PropertyItem In bmp1.PropertyItems
                     ' Tag 306 is EXIF DateTime, type 2 ASCII, in the form "YYYY:MM:DD HH:MM:SS"
                     ' with a trailing null that Trim removes. It is written as "YYYYyMMmDDd", then
@@ -742,7 +742,7 @@ Public Class Form24
 
             End If
             fname1 = selectfo + "\" + TextBox1.Text + "_" + i.ToString() + typeno1
-            Dim objBmp As New Bitmap(fname1)
+            Dim objBmp As New Bitmap(fname1.Replace("\", IO.Path.DirectorySeparatorChar))
             For Each objImg As System.Drawing.Imaging.PropertyItem In objBmp.PropertyItems
                 If objImg.Id = 306 And objImg.Type = 2 Then
                     strc = System.Text.Encoding.ASCII.GetString(objImg.Value)

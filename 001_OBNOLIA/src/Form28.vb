@@ -89,7 +89,7 @@ Public Class Form28
         Dim ni As TreeNode
         For Each Drv In Directory.GetLogicalDrives
             ' ドライブノードを生成
-            ni = New TreeNode(Drv.Replace("\", ""), 0, 1)
+            ni = New TreeNode(Drv.Replace("\", "").TrimEnd("/"c), 0, 1)
             ' 親ノードにドライブノードを追加
             tvFolders.Nodes.Add(ni)
             ' デフォルト表示状態の設定

@@ -50,7 +50,7 @@ Public Class Form5
         For Each DriveName As String In _
         System.IO.Directory.GetLogicalDrives
             'TreeNodeを作成
-            Dim node As New TreeNode(DriveName.Replace("\", ""), 0, 1)
+            Dim node As New TreeNode(DriveName.Replace("\", "").TrimEnd("/"c), 0, 1)
             'TreeViewに追加
             tvFolders.Nodes.Add(node)
             ' Selecting the C drive node at start raises AfterSelect, which lists its subfolders.
@@ -450,7 +450,7 @@ Public Class Form5
                     shou = InStrRev(fname2, ".jpg") + InStrRev(fname2, ".JPG")
                     If shou > 0 Then
 
-                        Dim img As Bitmap = New Bitmap(fname2)
+                        Dim img As Bitmap = New Bitmap(fname2.Replace("\", IO.Path.DirectorySeparatorChar))
                         imgExif = ""
 
                         For Each p As PropertyItem In img.PropertyItems

@@ -39,7 +39,7 @@ Public Class Form9
         Dim drv As String
         Dim drvNode As TreeNode
         For Each drv In Directory.GetLogicalDrives
-            drvNode = New TreeNode(drv.Replace("\", ""), 0, 1)
+            drvNode = New TreeNode(drv.Replace("\", "").TrimEnd("/"c), 0, 1)
             Me.tvFolders.Nodes.Add(drvNode)
             ' Selecting the C drive at load fires AfterSelect, which fills its first level and
             ' lists its files.

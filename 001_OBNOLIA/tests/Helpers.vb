@@ -1,8 +1,49 @@
 Friend Module Helpers
+    Private WithEvents Dismisser As New Timer With {.Interval = 50}
+    ''' <summary>Message boxes seen by the dismisser, in order.</summary>
+    Friend Messages As New List(Of String)
+
     ''' <summary>A new empty folder under the system temp folder.</summary>
     Friend Function NewFolder() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "obnolia-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Return dir
     End Function
+
+    ''' <summary>Closes every message box the code under test opens, as a user clicking OK would.</summary>
+    Friend Sub DismissMessageBoxes()
+        Dismisser.Start()
+    End Sub
+
+    Private Sub Dismisser_Tick(sender As Object, e As EventArgs) Handles Dismisser.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Selects the tree nodes from the root down to dir, as a user clicking each would.</summary>
+    Friend Sub SelectFolder(ByVal tree As TreeView, ByVal dir As String)
+        Dim node As TreeNode = tree.Nodes(0)
+        tree.SelectedNode = node
+        For Each part As String In dir.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+            node = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = part)
+            tree.SelectedNode = node
+        Next
+    End Sub
+
+    ''' <summary>Writes a small JPEG whose EXIF DateTime (tag 306) is shot ("YYYY:MM:DD HH:MM:SS").</summary>
+    Friend Sub WriteJpeg(ByVal file As String, ByVal shot As String)
+        Dim ms As New MemoryStream()
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim tiff As New List(Of Byte)(New Byte() {&H49, &H49, &H2A, 0, 8, 0, 0, 0, 1, 0, &H32, 1, 2, 0, 20, 0, 0, 0, 26, 0, 0, 0, 0, 0, 0, 0})
+        tiff.AddRange(Text.Encoding.ASCII.GetBytes(shot & ChrW(0)))
+        Dim exif As Byte() = Text.Encoding.ASCII.GetBytes("Exif" & ChrW(0) & ChrW(0)).Concat(tiff).ToArray()
+        Dim head As Byte() = {&HFF, &HD8, &HFF, &HE1, CByte((exif.Length + 2) >> 8), CByte((exif.Length + 2) And 255)}
+        IO.File.WriteAllBytes(file, head.Concat(exif).Concat(ms.ToArray().Skip(2)).ToArray())
+    End Sub
 End Module
