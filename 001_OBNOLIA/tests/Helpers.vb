@@ -46,4 +46,24 @@ Friend Module Helpers
         Dim head As Byte() = {&HFF, &HD8, &HFF, &HE1, CByte((exif.Length + 2) >> 8), CByte((exif.Length + 2) And 255)}
         IO.File.WriteAllBytes(file, head.Concat(exif).Concat(ms.ToArray().Skip(2)).ToArray())
     End Sub
+
+    ''' <summary>Saves a white JPEG page with one line of black text in the font.</summary>
+    Friend Sub WritePage(ByVal file As String, ByVal font As String, ByVal text As String)
+        Using bmp As New Bitmap(1200, 300), g As Graphics = Graphics.FromImage(bmp), f As New Font(font, 40, GraphicsUnit.Pixel)
+            g.Clear(Color.White)
+            g.DrawString(text, f, Brushes.Black, 60, 100)
+            bmp.Save(file, Imaging.ImageFormat.Jpeg)
+        End Using
+    End Sub
+
+    ''' <summary>Registers the folder's pages in Form24 as the book name (実行), as a user would.</summary>
+    Friend Function Register(ByVal dir As String, ByVal name As String) As OBNOLIA.Form24
+        DismissMessageBoxes()
+        Dim f As New OBNOLIA.Form24
+        f.Show()
+        SelectFolder(f.tvFolders, dir)
+        f.TextBox1.Text = name
+        f.Button1.PerformClick()
+        Return f
+    End Function
 End Module
