@@ -466,6 +466,7 @@ Public Class Form14
                     ic3 = InStr(f.Name, "_Text.txt")
                     If InStr(f.Name, "_map.csv") > 0 Then
                         ic6 = 1
+                        FullPathmap = foname(ic4) & "\" & f.Name
                     End If
 
                     If ic3 >= 1 Then
@@ -490,8 +491,6 @@ Public Class Form14
                 If ic6 >= 1 Then
                     '地図ファイル処理
 
-                    tex2 = Split(f.Name, "_")
-                    FullPathmap = foname(ic4) & "\" & tex2(0) & "_map.csv"
                     ' The map is copied whole only for the first list entry, before any map has
                     ' been written. Every later map is appended with its page numbers shifted.
                     If imt = 0 And ic4 = 0 Then
@@ -722,11 +721,11 @@ Public Class Form14
                             If Integer.Parse(kc3(kv1)) > Integer.Parse(kc3(kv2)) Then
                                 kc1(i) = kv2
                                 kc1(j) = kv1
-                            Else
-                                If kc3(kv1) > kc3(kv2) Then
-                                    kc1(i) = kv2
-                                    kc1(j) = kv1
-                                End If
+                            End If
+                        Else
+                            If kc3(kv1) > kc3(kv2) Then
+                                kc1(i) = kv2
+                                kc1(j) = kv1
                             End If
                         End If
 
@@ -744,11 +743,11 @@ Public Class Form14
                             If Integer.Parse(kc3(kv1)) > Integer.Parse(kc3(kv2)) Then
                                 kc1(i) = kv2
                                 kc1(j) = kv1
-                            Else
-                                If kc3(kv1) > kc3(kv2) Then
-                                    kc1(i) = kv2
-                                    kc1(j) = kv1
-                                End If
+                            End If
+                        Else
+                            If kc3(kv1) > kc3(kv2) Then
+                                kc1(i) = kv2
+                                kc1(j) = kv1
                             End If
                         End If
                     End If
@@ -762,9 +761,13 @@ Public Class Form14
         For i = 1 To kc - 1
             kv3 = kc1(i)
             CheckedListBox1.Items.Add((fo2(kv3)))
-            ' The check list is 0-based while kc1 is 1-based.
+            ' The check list is 0-based while kc1 is 1-based. The merge reads the books in the
+            ' order and with the marks of this list.
             CheckedListBox1.SetItemChecked(i - 1, True)
+            foname(i - 1) = Label9.Text & "\" & fo2(kv3)
+            foname2(i - 1) = fo2(kv3)
         Next i
+        ic4 = kc - 1
 
     End Sub
 
@@ -926,9 +929,9 @@ Public Class Form14
                 If jc1 > 0 Then
 
                     spls1 = Split(line, ",")
-                    ' The source map's first field is shifted by the target's entry count. For
-                    ' example, with ic2 30, field 3 becomes 32.
-                    ic1 = spls1(0) + ic2 - 1
+                    ' The source map's first field is shifted by the target's entry count, as the
+                    ' pages are. For example, with ic2 30, field 3 becomes 33.
+                    ic1 = spls1(0) + ic2
                     ia1 = line.IndexOf(",")
                     mapfil2 = ic1 & line.Substring(ia1)
                     writer2.WriteLine(mapfil2)

@@ -613,13 +613,13 @@ Public Class Form24
             strArry1 = Split(newfnam(i), ".")
 
             For k = 2 To 5
-                If strArry1(1) = strItems(k) Then
+                If strArry1(UBound(strArry1)) = strItems(k) Then
                     j = 1
                 End If
             Next
 
-            ' An image without tag 306 adds no line for its page. A non-image adds a bare "i&"
-            ' line.
+            ' An image without tag 306, like a non-image, adds a bare "i&" line, so every page
+            ' keeps its line.
             If j = 1 Then
                 fname9 = newfnam(i)
                 ' Bitmap keeps the file open until Dispose, which runs before the next page.
@@ -645,10 +645,12 @@ Public Class Form24
                         Call ymdyd()
                         abstract = abstract1 + weekd & "  " & abstract3
                         abstract2 = abstract2 & i.ToString + "&Date " + abstract + "&" & vbCr & vbLf
+                        j = 0
                         Exit For
                     End If
 
                 Next
+                If j = 1 Then abstract2 = abstract2 & i.ToString & "&" & vbCr & vbLf
 
 
                 bmp1.Dispose()

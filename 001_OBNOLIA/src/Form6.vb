@@ -46,11 +46,11 @@ Public Class Form6
 
         nofi = 1
         Dim fi As System.IO.FileInfo
-        ' Files whose names contain "_" but neither ".txt" nor "BAK" count as page images, stored
-        ' from index 1.
+        ' Files whose names contain "_" but neither ".txt", "_map.csv" nor "BAK" count as page
+        ' images, stored from index 1.
         For Each fi In di.GetFiles()
 
-            aa = InStr(fi.Name, ".txt")
+            aa = InStr(fi.Name, ".txt") + InStr(fi.Name, "_map.csv")
 
             aa2 = InStr(fi.Name, "_")
 
@@ -311,7 +311,7 @@ Public Class Form6
 
             Dim Sw As New System.IO.StreamWriter(str2, True, System.Text.Encoding.GetEncoding("shift_jis"))
 
-            Sw.WriteLine(str3)
+            Sw.Write(str3)
 
             Sw.Close()
 
@@ -343,7 +343,7 @@ Public Class Form6
 
             Dim Sw As New System.IO.StreamWriter(str2, False, System.Text.Encoding.GetEncoding("shift_jis"))
 
-            Sw.WriteLine(str3)
+            Sw.Write(str3)
 
             Sw.Close()
 

@@ -11,17 +11,16 @@ Public Class FolderTreeTests
     End Sub
 
     <Fact>
-    Public Sub ShootingDateOfAJpegIsWrittenToTheMemo()
-        Dim dir As String = NewFolder()
+    Public Sub ShootingDateOfEachPageIsWrittenToTheMemo()
+        Dim dir As String = Path.Combine(NewFolder(), "vol.1")
+        Directory.CreateDirectory(dir)
         WriteJpeg(Path.Combine(dir, "scan_1.jpg"), "2020:01:02 03:04:05")
-        DismissMessageBoxes()
-        Dim f As New OBNOLIA.Form24
-        f.Show()
-        SelectFolder(f.tvFolders, dir)
-        f.TextBox1.Text = "book"
-        f.Button1.PerformClick()
+        WritePage(Path.Combine(dir, "scan_2.jpg"), "DejaVu Sans", "no date")
+        Dim f As OBNOLIA.Form24 = Register(dir, "book")
         f.Button5.PerformClick()
         f.Close()
-        Assert.Contains("1&Date 2020y01m02d(Thu)  03g04f05b&", File.ReadAllText(Path.Combine(dir, "book_Memo.txt")))
+        Dim memo() As String = File.ReadAllLines(Path.Combine(dir, "book_Memo.txt"))
+        Assert.Equal("1&Date 2020y01m02d(Thu)  03g04f05b&", memo(0))
+        Assert.Equal("2&", memo(1))
     End Sub
 End Class

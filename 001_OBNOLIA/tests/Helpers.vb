@@ -56,6 +56,19 @@ Friend Module Helpers
         End Using
     End Sub
 
+    ''' <summary>Makes the book folder: pages name_1..n.jpg holding "tag page i", and its Index, Text and
+    ''' Memo files (Shift-JIS) with the lines "i&amp;tag Kind i".</summary>
+    Friend Sub MakeBook(ByVal folder As String, ByVal name As String, ByVal pages As Integer, ByVal tag As String)
+        Directory.CreateDirectory(folder)
+        For Each kind As String In {"Index", "Text", "Memo"}
+            File.WriteAllLines(Path.Combine(folder, name & "_" & kind & ".txt"),
+                Enumerable.Range(1, pages).Select(Function(i) i & "&" & tag & " " & kind & " " & i), Text.Encoding.GetEncoding("shift_jis"))
+        Next
+        For i As Integer = 1 To pages
+            File.WriteAllText(Path.Combine(folder, name & "_" & i & ".jpg"), tag & " page " & i)
+        Next
+    End Sub
+
     ''' <summary>Registers the folder's pages in Form24 as the book name (実行), as a user would.</summary>
     Friend Function Register(ByVal dir As String, ByVal name As String) As OBNOLIA.Form24
         DismissMessageBoxes()
