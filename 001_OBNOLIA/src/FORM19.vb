@@ -176,7 +176,7 @@ Public Class Form19
         If iys <> 0 And ims <> 0 And ids <> 0 And iye <> 0 And ime <> 0 And ide <> 0 Then
             flagymd = 1
             iy = iys : im = ims : id = ids : Call ymdyd() : xjds = xjd
-            iy = iye : im = ime : id = ide : Call ymdyd() : xjde = xjd
+            iy = iye : im = ime : id = ide + 1 : Call ymdyd() : xjde = xjd
         End If
 
         If iys <> 0 And ims <> 0 And ids <> 0 And iye = 0 And ime = 0 And ide = 0 Then
@@ -191,13 +191,13 @@ Public Class Form19
 
             ' A year alone spans 1 January to 31 December of that year.
             iy = iys : im = 1 : id = 1 : Call ymdyd() : xjds = xjd
-            iy = iys : im = 12 : id = 31 : Call ymdyd() : xjde = xjd
+            iy = iys + 1 : im = 1 : id = 1 : Call ymdyd() : xjde = xjd
         End If
 
         If iys <> 0 And ims = 0 And ids = 0 And iye <> 0 And ime = 0 And ide = 0 Then
             flagymd = 1
             iy = iys : im = 1 : id = 1 : Call ymdyd() : xjds = xjd
-            iy = iye : im = 12 : id = 31 : Call ymdyd() : xjde = xjd
+            iy = iye + 1 : im = 1 : id = 1 : Call ymdyd() : xjde = xjd
         End If
 
         If iys = 0 And ims <> 0 And ids = 0 And iye = 0 And ime = 0 And ide = 0 Then
@@ -624,7 +624,7 @@ Public Class Form19
                                 If noab(j) > 0 Then
                                     ' A&B term: B must start exactly noab characters after A
                                     ' starts.
-                                    If inside.IndexOf(keyb(j)) - inside.IndexOf(keya(j)) = noab(j) Then
+                                    If inside.IndexOf(keya(j)) >= 0 And inside.IndexOf(keyb(j)) - inside.IndexOf(keya(j)) = noab(j) Then
                                         nohitt24(0) = nohitt24(0) + 1
                                         Exit For
                                     End If
@@ -654,7 +654,7 @@ Public Class Form19
                         For i = 0 To noi
                             jc1 = 0
                             If noab(i) > 0 Then
-                                If inside.IndexOf(keyb(i)) - inside.IndexOf(keya(i)) = noab(i) Then
+                                If inside.IndexOf(keya(i)) >= 0 And inside.IndexOf(keyb(i)) - inside.IndexOf(keya(i)) = noab(i) Then
                                     nohitt24(0) = nohitt24(0) + 1
                                 End If
                             End If
@@ -761,12 +761,17 @@ Public Class Form19
 
                                 ' Mode 1 compares full Julian dates. Modes 2 to 4 ignore the year
                                 ' and compare month, day of month, or month and day.
-                                If flagymd = 1 And xjd > xjds And xjd < xjde Then flagtime1 = 1
+                                If flagymd = 1 And xjd >= xjds And xjd < xjde Then flagtime1 = 1
                                 If flagymd = 2 And im >= ims And im <= ime Then flagtime1 = 1
                                 If flagymd = 3 And DD >= ids And DD <= ide Then flagtime1 = 1
                                 If flagymd = 4 And im >= ims And im <= ime Then
-                                    If im = ims And DD >= ids Then flagtime1 = 1
-                                    If im = ime And DD <= ide Then flagtime1 = 1
+                                    If im = ims And im = ime Then
+                                        If DD >= ids And DD <= ide Then flagtime1 = 1
+                                    Else
+                                        If im = ims And DD >= ids Then flagtime1 = 1
+                                        If im > ims And im < ime Then flagtime1 = 1
+                                        If im = ime And DD <= ide Then flagtime1 = 1
+                                    End If
                                 End If
 
                                 If flaghh1 = 1 Then
@@ -827,7 +832,7 @@ Public Class Form19
                         If CB = 1 Then
                             For j = keys(i) To keye(i)
                                 jc1 = InStrRev(inside, strkey2(j))
-                                If jc1 > 0 Then nohitt24(0) = nohitt24(0) + 1
+                                If jc1 > 0 Then nohitt24(0) = nohitt24(0) + 1 : Exit For
                             Next
                         Else
                             jc1 = InStrRev(inside, linea5(i))
@@ -970,10 +975,10 @@ Public Class Form19
 
                                     Call JDymd()
 
-                                    If flagymd = 1 And xjd > xjds And xjd < xjde Then flagtime1 = 1
+                                    If flagymd = 1 And xjd >= xjds And xjd < xjde Then flagtime1 = 1
                                     If flagymd = 2 And im >= ims And im <= ime Then flagtime1 = 1
                                     If flagymd = 3 And DD >= ids And DD <= ide Then flagtime1 = 1
-                                    If im >= ims And im <= ime Then
+                                    If flagymd = 4 And im >= ims And im <= ime Then
                                         If im = ims And im = ime Then
                                             If DD >= ids And DD <= ide Then flagtime1 = 1
                                         Else
@@ -1142,8 +1147,10 @@ Public Class Form19
                 k = k + 1
 
             Loop
-            ' k ends as the number of _Orig.txt entries, so new page files are numbered from k+1.
+            ' k ends as the number of _Orig.txt entries, so new page files and lines are numbered
+            ' from k+1.
             k = k - 1
+            jto = k
 
             sr.Close()
             noo = k
@@ -1398,7 +1405,6 @@ Public Class Form19
 
                         ' Here q ends its book's run, so a larger page goes directly after it.
                         If nump(j) > nump(q) Then
-                            If j = od4 Then Exit For
                             For su = j To i + 2 Step -1
                                 ECK(su) = ECK(su - 1)
                             Next

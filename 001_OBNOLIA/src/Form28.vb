@@ -297,8 +297,8 @@ Public Class Form28
         chitem = Split(outk, vbNewLine)
         itemi = Split(outk, vbNewLine).Length - 1
 
-        ' RB = 3 writes the whole text only when the number of matching terms, summed over all
-        ' groups, equals nokey.
+        ' RB = 3 writes the whole text only when the number of matching groups (a group counts
+        ' once, whichever of its terms match) equals nokey.
         If RB = 3 Then  '全体の表題チェック
             kwlist = 0
             If CB = 1 Then
@@ -307,6 +307,7 @@ Public Class Form28
                         haket = InStrRev(outk, strkey2(i))
                         If haket > 0 Then
                             kwlist = kwlist + 1
+                            Exit For
                         End If
                     Next
                 Next
@@ -330,12 +331,13 @@ Public Class Form28
                         For i = keys(kk) To keye(kk)
                             haket = InStrRev(CStr(chitem(kaneki)), strkey2(i))
                             If haket > 0 Then
-                                ' RB = 2 writes the line once for each term it contains, so "a b"
-                                ' with keys a and b is written twice.
+                                ' RB = 2 writes the line once for each group it contains, so "a b"
+                                ' with groups a and b is written twice.
                                 If RB = 2 Then
                                     srMove.WriteLine(chitem(kaneki))
                                 End If
                                 kwlist = kwlist + 1
+                                Exit For
                             End If
                         Next
                     Next

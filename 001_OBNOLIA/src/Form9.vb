@@ -423,9 +423,10 @@ Public Class Form9
                 ch2 = kai
                 For ch = 0 To instr4 - 1
 
-                    str4 = str12 + "_" + b2a(ch) + ","
-                    ' The trailing comma keeps page 1 from matching page 12. strb was read before
-                    ' the appends, so the same pages count as new here as in the copy loop.
+                    str4 = str12 + "_" + b2a(ch) + "."
+                    ' The "." after the page number keeps page 1 from matching page 12. strb was
+                    ' read before the appends, so the same pages count as new here as in the copy
+                    ' loop.
                     c = InStrRev(strb, str4)
                     If c <= 0 Then
                         ch2 = ch2 + 1
@@ -452,7 +453,7 @@ Public Class Form9
                             v = t3.IndexOf("&")
                             t3 = t3.Remove(0, (v + 1))
                             ' Memo lines take the form "<n>&orig.5@<source file>&<rest>".
-                            stra = CStr(ch2) + "&orig.5@" + abc(ch + 1) + "&" + t3
+                            stra = CStr(ch2) + "&orig.5@" + abc(ch2 - kai) + "&" + t3
                             sw4.WriteLine(stra)
 
                         End If
@@ -704,9 +705,6 @@ Public Class Form9
                     If cde(g) <> cde(e) Then
 
                         If abc(b) > abc(g) Then
-                            If b = od4 Then
-                                Exit For
-                            End If
                             For c = b To d + 2 Step -1
 
                                 str123(c) = str123(c - 1)
@@ -759,11 +757,10 @@ Public Class Form9
         sw7.Close()
 
         ss4 = 0
-        ' The FolderPath argument is not used. Paths come from Foldername and EBname, which must
-        ' already name the book folder and its file prefix.
-        FullPathIndex = Foldername & "\" & EBname & "_Index.txt"
-        FullPathText = Foldername & "\" & EBname & "_Text.txt"
-        FullPathMemo = Foldername & "\" & EBname & "_Memo.txt"
+        ' Paths come from FolderPath, the album folder, and EBname, its file prefix.
+        FullPathIndex = FolderPath & "\" & EBname & "_Index.txt"
+        FullPathText = FolderPath & "\" & EBname & "_Text.txt"
+        FullPathMemo = FolderPath & "\" & EBname & "_Memo.txt"
         Dim sr12, sr13, sr14 As StreamReader
         sr12 = New StreamReader(FullPathIndex, System.Text.Encoding.GetEncoding("Shift-JIS"))
         sr13 = New StreamReader(FullPathText, System.Text.Encoding.GetEncoding("Shift-JIS"))
@@ -824,7 +821,7 @@ Public Class Form9
         ReDim flan12(10000)
         ReDim flan13(10000)
 
-        obj = New DirectoryInfo(Foldername & "\")
+        obj = New DirectoryInfo(FolderPath & "\")
 
         Dim str13, str14, tenpofile As String
         tenpofile = "\tenpofile"
@@ -832,7 +829,7 @@ Public Class Form9
         Dim strif As String
         str112 = Split(Label6.Text, "\")
         strif = ""
-        Orignam = Foldername + "\" + EBname + "_Orig.txt"
+        Orignam = FolderPath + "\" + EBname + "_Orig.txt"
 
         ' Files are renumbered in two passes through temporary "tenpofile_<n>" names, because
         ' moving old page ik straight onto page v7 could overwrite a page not yet moved (for
@@ -841,8 +838,8 @@ Public Class Form9
         For v7 = 1 To od4
             ik = str123(v7)
 
-            strf = Foldername + "\" + EBname + "_" + CStr(ik) + ".jpg"
-            strg = Foldername + "\" + EBname + "_" + CStr(ik) + ".pdf"
+            strf = FolderPath + "\" + EBname + "_" + CStr(ik) + ".jpg"
+            strg = FolderPath + "\" + EBname + "_" + CStr(ik) + ".pdf"
             If File.Exists((strf)) = True Then
                 strif = strf
                 instr3 = "jpg"
@@ -853,8 +850,8 @@ Public Class Form9
 
             End If
 
-            str1 = Foldername + tenpofile + "_" + CStr(v7) + "." + instr3
-            str2 = Foldername + "\" + EBname + "_" + CStr(v7) + "." + instr3
+            str1 = FolderPath + tenpofile + "_" + CStr(v7) + "." + instr3
+            str2 = FolderPath + "\" + EBname + "_" + CStr(v7) + "." + instr3
             flan12(v7) = str1
             flan13(v7) = str2
             File.Move(strif, str1)

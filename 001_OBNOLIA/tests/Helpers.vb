@@ -57,17 +57,24 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>Makes the book folder: pages name_1..n.jpg holding "tag page i", and its Index, Text and
-    ''' Memo files (Shift-JIS) with the lines "i&amp;tag Kind i".</summary>
-    Friend Sub MakeBook(ByVal folder As String, ByVal name As String, ByVal pages As Integer, ByVal tag As String)
+    ''' Memo files (Shift-JIS) with the lines "i&amp;tag Kind i", or "i&amp;" and the given text or memo.</summary>
+    Friend Sub MakeBook(ByVal folder As String, ByVal name As String, ByVal pages As Integer, ByVal tag As String,
+                        Optional ByVal texts() As String = Nothing, Optional ByVal memos() As String = Nothing)
         Directory.CreateDirectory(folder)
         For Each kind As String In {"Index", "Text", "Memo"}
+            Dim given() As String = If(kind = "Text", texts, If(kind = "Memo", memos, Nothing))
             File.WriteAllLines(Path.Combine(folder, name & "_" & kind & ".txt"),
-                Enumerable.Range(1, pages).Select(Function(i) i & "&" & tag & " " & kind & " " & i), Text.Encoding.GetEncoding("shift_jis"))
+                Enumerable.Range(1, pages).Select(Function(i) i & "&" & If(given Is Nothing, tag & " " & kind & " " & i, given(i - 1))),
+                Text.Encoding.GetEncoding("shift_jis"))
         Next
         For i As Integer = 1 To pages
             File.WriteAllText(Path.Combine(folder, name & "_" & i & ".jpg"), tag & " page " & i)
         Next
     End Sub
+
+    Friend Function Lines(ByVal file As String) As String()
+        Return IO.File.ReadAllLines(file, Text.Encoding.GetEncoding("shift_jis"))
+    End Function
 
     ''' <summary>Registers the folder's pages in Form24 as the book name (実行), as a user would.</summary>
     Friend Function Register(ByVal dir As String, ByVal name As String) As OBNOLIA.Form24

@@ -1,8 +1,4 @@
 Public Class MergeTests
-    Private Shared Function Lines(ByVal file As String) As String()
-        Return IO.File.ReadAllLines(file, Text.Encoding.GetEncoding("shift_jis"))
-    End Function
-
     ''' <summary>Form14 in 統合 mode with the books of the library listed and the destination chosen.</summary>
     Private Shared Function MergeWindow(ByVal library As String, ByVal destination As String) As OBNOLIA.Form14
         DismissMessageBoxes()
