@@ -120,12 +120,12 @@ Public Class Form12
         Dim keywindex As Integer
         '
         key_text = TextBox1.Text                 '検索キーワード
-        ' Half-width and full-width spaces both separate keywords. One ",," pass joins a double
-        ' gap, so "a  b" gives "a,b", but "a   b" still leaves an empty keyword.
+        ' Half-width and full-width spaces both separate keywords, and empty keywords are
+        ' dropped, so "a   b " gives "a" and "b".
         key_text = Replace(key_text, " ", ",")
         key_text = Replace(key_text, "　", ",")
         key_text = Replace(key_text, ",,", ",")
-        keyw2 = Split(key_text, ",")   'キーワード分離
+        keyw2 = Split(key_text, ",").Where(Function(kw) kw <> "").ToArray()   'キーワード分離
         noi = UBound(keyw2)
         ListBox2.Items.Clear()
         no2 = 0
@@ -191,7 +191,7 @@ Public Class Form12
                 If RadioButton5.Checked Then
                     ' The custom colour is read again for every match. Text containing "RGB", such
                     ' as the default "#RGB", stops the method and leaves later matches uncoloured.
-                    P1 = TextBox4.Text
+                    P1 = Replace(TextBox4.Text, ",", " ")
                     keywindex = InStr(P1, "RGB")
                     If keywindex >= 1 Then
                         MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
@@ -214,8 +214,8 @@ Public Class Form12
                         hexB = "&H" & P1.Substring(5, 2)
                         TextBox.SelectionColor = Color.FromArgb(hexR, hexG, hexB)
                     End If
-                    ' Space-separated decimals such as "255 128 0", each of which must be below
-                    ' 256.
+                    ' Decimals separated by spaces or commas, such as "255,128,0", each of which
+                    ' must be below 256.
                     keywindex = InStr(P1, " ")
                     If keywindex >= 1 Then
                         Dim g() As String
@@ -264,7 +264,7 @@ Public Class Form12
         key = Replace(key, " ", ",")
         key = Replace(key, "　", ",")
         key = Replace(key, ",,", ",")
-        keyw2 = Split(key, ",")   'キーワード分離
+        keyw2 = Split(key, ",").Where(Function(kw) kw <> "").ToArray()   'キーワード分離
         noi = UBound(keyw2)
         ListBox2.Items.Clear()
         no2 = 0
@@ -308,31 +308,8 @@ Public Class Form12
             MsgBox("キーワードは検出されません")
             Exit Sub
         End If
-        WebBrowser1.Navigate("")
-        FullPath = EBnam & "#page=" & bno
-        ' MsgBox is modal, so navigation waits until the user closes it.
-        MsgBox(bno & "頁に")
-        WebBrowser1.Refresh()
-        WebBrowser1.Navigate(FullPath)
-
-        Label1.Text = bno & "頁のテキスト"
-        TextBox.Text = TextText(bno)
-        k = 0
-        Dim sp As Integer
-        Do Until k > noi
-            sp = TextBox.Text.IndexOf(keyw2(k))
-            Do While sp >= 0 AndAlso keyw2(k) <> ""
-                TextBox.Select(sp, 0)
-                TextBox.SelectionLength = keyw2(k).Length
-                ' Always blue here. The colour choice applies only to the search at load and to
-                ' list selection.
-                TextBox.SelectionColor = Color.Blue
-                Dim NextIndex As Integer = sp + keyw2(k).Length
-                If NextIndex >= TextBox.Text.Length Then Exit Do
-                sp = TextBox.Text.IndexOf(keyw2(k), NextIndex)
-            Loop
-            k = k + 1
-        Loop
+        ' The first page found is shown through the list, in the colour chosen.
+        ListBox2.SelectedIndex = 0
     End Sub
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         '閉じる
@@ -374,7 +351,7 @@ Public Class Form12
                     TextBox.SelectionColor = Color.Red
                 End If
                 If RadioButton5.Checked Then
-                    a1 = TextBox4.Text
+                    a1 = Replace(TextBox4.Text, ",", " ")
                     keywindex = InStr(a1, "RGB")
                     If keywindex >= 1 Then
                         MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")

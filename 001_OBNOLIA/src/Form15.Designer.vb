@@ -176,6 +176,7 @@ Partial Class Form15
         '
         Me.GroupBox2.Controls.Add(Me.RadioButton4)
         Me.GroupBox2.Controls.Add(Me.RadioButton3)
+        Me.GroupBox2.Controls.Add(Me.RadioButton5)
         Me.GroupBox2.Location = New System.Drawing.Point(215, 518)
         Me.GroupBox2.Margin = New System.Windows.Forms.Padding(4)
         Me.GroupBox2.Name = "GroupBox2"
@@ -214,7 +215,7 @@ Partial Class Form15
         '
         Me.RadioButton5.AutoSize = True
         Me.RadioButton5.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.RadioButton5.Location = New System.Drawing.Point(456, 537)
+        Me.RadioButton5.Location = New System.Drawing.Point(241, 19)
         Me.RadioButton5.Margin = New System.Windows.Forms.Padding(4)
         Me.RadioButton5.Name = "RadioButton5"
         Me.RadioButton5.Size = New System.Drawing.Size(70, 24)
@@ -314,7 +315,6 @@ Partial Class Form15
         Me.BackColor = System.Drawing.SystemColors.Info
         Me.ClientSize = New System.Drawing.Size(1122, 841)
         Me.Controls.Add(Me.Label7)
-        Me.Controls.Add(Me.RadioButton5)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.Label5)

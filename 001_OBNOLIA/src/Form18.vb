@@ -325,7 +325,7 @@ Public Class Form18
                 ' Shift_JIS, so that the CSV reader below, which also uses Shift-JIS, reads the
                 ' same names back.
                 strms = New IO.StreamWriter(outfo, False, System.Text.Encoding.GetEncoding("shift_jis"))
-                strms.WriteLine(ts)
+                strms.Write(ts)
                 strms.Close()
                 di = New IO.DirectoryInfo(Label7.Text & "\")
                 ListBox2.Items.Clear()

@@ -12,9 +12,10 @@ Public Class Form20
         Label8.Visible = False
 
         Dim i As Integer
-        ' Counts the backslashes in instr2 to get one "..\" per folder level. For "C:\Docs\Book"
-        ' that is 2, so str2 = "..\..\", which climbs from that folder back to the drive root.
-        i = instr2.Length - instr2.Replace("\", "").Length
+        ' Counts the separators ("\" or "/") in instr2 to get one "..\" per folder level. For
+        ' "C:\Docs\Book" that is 2, so str2 = "..\..\", which climbs from that folder back to the
+        ' drive root.
+        i = instr2.Length - instr2.Replace("\", "").Replace("/", "").Length
         str2 = ""
         For z = 1 To i
             str2 = str2 + "..\"
@@ -146,9 +147,9 @@ Public Class Form20
             Next
             ' The target name carries b + 1, so each appended link opens in its own window name.
             ' The first link written gets dummy0.
-            tx1 = tx1 + "<a href=" + TextBox2.Text + " target=dummy" + CStr(b + 1) + ">" + TextBox1.Text + "</a><br>"
+            tx1 = tx1 + "<a href=""" + TextBox2.Text + """ target=dummy" + CStr(b + 1) + ">" + TextBox1.Text + "</a><br>"
         Else
-            tx1 = "<a href=" + TextBox2.Text + " target=dummy0>" + TextBox1.Text + "</a><br>"
+            tx1 = "<a href=""" + TextBox2.Text + """ target=dummy0>" + TextBox1.Text + "</a><br>"
         End If
 
         ' False overwrites the whole file, in the same Shift_JIS encoding it was read with.
@@ -241,10 +242,10 @@ Public Class Form20
             TextBox3.Visible = False
             Label8.Visible = False
             path = selectfo + "\" + ListBox2.Text
-            ' Remove(0, 3) drops the drive prefix such as "C:\", so the path becomes relative to
-            ' the folder in instr2. This only points at the right file when it is on the same
-            ' drive as instr2.
-            path = str2 + path.Remove(0, 3)
+            ' Dropping the root prefix up to the first "\" ("C:\", or "\" under "/") makes the path
+            ' relative to the folder in instr2. This only points at the right file when it is on
+            ' the same drive as instr2.
+            path = str2 + path.Remove(0, path.IndexOf("\") + 1)
             TextBox2.Text = path
         Else
             TextBox3.Visible = True
@@ -280,7 +281,7 @@ Public Class Form20
             TextBox3.Visible = False
             Label8.Visible = False
             path = selectfo + "\" + ListBox2.Text
-            path = str2 + path.Remove(0, 3)
+            path = str2 + path.Remove(0, path.IndexOf("\") + 1)
             TextBox2.Text = path
         Else
             TextBox3.Visible = True

@@ -139,23 +139,18 @@ Public Class Form23
         strb2 = StrConv(instr0, vbNarrow)
         strb3 = StrConv(instr0, vbWide)
 
+        ' The katakana form strbef is offered once, by the test below.
         If instr0 <> strb3 Then
-            CheckedListBox1.Items.Add(strbef)
-            Nosel = Nosel + 1
-            SelAfc(Nosel) = strbef
             CheckedListBox1.Items.Add(strb3)
             Nosel = Nosel + 1
             SelAfc(Nosel) = strb3
-            strall = strall + strbef + "," + strb3 + ","
+            strall = strall + strb3 + ","
         End If
         If instr0 <> strb2 Then
-            CheckedListBox1.Items.Add(strbef)
-            Nosel = Nosel + 1
-            SelAfc(Nosel) = strbef
             CheckedListBox1.Items.Add(strb2)
             Nosel = Nosel + 1
             SelAfc(Nosel) = strb2
-            strall = strall + strbef + "," + strb2 + ","
+            strall = strall + strb2 + ","
         End If
 
         If instr0 <> strbef Then

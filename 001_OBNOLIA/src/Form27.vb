@@ -11,6 +11,6 @@ Friend Class Form27
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-
+        Me.Close()
     End Sub
 End Class

@@ -308,12 +308,12 @@ Public Class Form5
                             End If
                         End If
 
-                        ' With two or more separators, every part after the first is joined before
-                        ' conversion. For example, "book_01_23" gives h = 2 and the text "0123",
-                        ' so 123. CInt throws if the joined text is not numeric.
+                        ' With two or more separators, the part after the last one is the number.
+                        ' For example, "my_book_23" gives h = 2 and the text "23", so 23. CInt
+                        ' throws if that text is not numeric.
                         If h > 1 Then
                             arraymoji = ""
-                            For i = 1 To h
+                            For i = h To h
                                 arraymoji = arraymoji & mojiretu(i)
                             Next
 

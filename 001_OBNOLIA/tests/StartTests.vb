@@ -20,6 +20,7 @@ Public Class StartTests
                 New OBNOLIA.Form12 With {.gsInfo = "1," & dir & "\t.txt,abc,and"},
                 New OBNOLIA.Form19 With {.instr4 = ",,,0,0,0,0,0,0,0,0"},
                 New OBNOLIA.Form20 With {.instr1 = "b", .instr2 = dir},
+                New OBNOLIA.Form23 With {.instr1 = "abc"},
                 New OBNOLIA.Form26 With {.gsInfo = dir & "/t.txt,abc"},
                 New OBNOLIA.Form28 With {.instr1 = "abc", .instr3 = "1", .instr4 = ""}}
             ShowAndClose(f)
