@@ -302,7 +302,7 @@ Public Class Form19
         Label6.Text = e.Node.FullPath
         selectfo = e.Node.FullPath
         Dim dir As String = selectfo
-        If System.IO.Directory.Exists(dir) Then
+        If System.IO.Directory.Exists(dir & "\") Then
             ' InStr returns 0 when a name is absent, so the sum is nonzero when the path contains
             ' any of these names, anywhere in the path. Such folders are not listed.
             start = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") _

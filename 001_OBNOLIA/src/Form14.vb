@@ -122,7 +122,7 @@ Public Class Form14
             folderpath = selectfo
 
             '指定フォルダが存在するか確認する
-            If System.IO.Directory.Exists(folderpath) = False Then
+            If System.IO.Directory.Exists(folderpath & "\") = False Then
                 MessageBox.Show(folderpath & " ドライブは準備ができていません")
             Else
                 ' Any path that contains one of these system folder names anywhere is excluded.
@@ -157,7 +157,7 @@ Public Class Form14
             folderpath = selectfo
 
             '指定フォルダが存在するか確認する
-            If System.IO.Directory.Exists(folderpath) = False Then
+            If System.IO.Directory.Exists(folderpath & "\") = False Then
                 MessageBox.Show(folderpath & " ドライブは準備ができていません")
             Else
                 ic1 = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") _

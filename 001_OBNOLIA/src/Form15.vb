@@ -98,7 +98,7 @@ Public Class Form15
         Dim ix As Integer
         st2 = selectfo
 
-        If Not Directory.Exists(st2) Then
+        If Not Directory.Exists(st2 & "\") Then
             MessageBox.Show(st2 & " ドライブは準備ができていません")
         Else
             ' InStr returns 0 when there is no match, so the sum is nonzero if any of these names

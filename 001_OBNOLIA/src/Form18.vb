@@ -184,12 +184,12 @@ Public Class Form18
         ' selectfo is read later by the CSV handler for the folder scan, so it must stay the
         ' folder whose files were listed.
         selectfo = e.Node.FullPath
-        Select Case selectfo
+        Select Case selectfo & "\"
             Case Is = ""
                 MessageBox.Show(selectfo & " ドライブは準備ができていません")
                 Exit Sub
             Case Else
-                If System.IO.Directory.Exists(selectfo) = False Then
+                If System.IO.Directory.Exists(selectfo & "\") = False Then
                     MessageBox.Show(selectfo & " ドライブは準備ができていません")
                     Exit Sub
                 End If

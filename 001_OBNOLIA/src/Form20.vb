@@ -208,7 +208,7 @@ Public Class Form20
         selectfo = e.Node.FullPath
         Dim strpath As String = selectfo
         ' Shows the message for a drive with no media, or any node path that does not exist.
-        If Directory.Exists(strpath) = False Then
+        If Directory.Exists(strpath & "\") = False Then
             MessageBox.Show(strpath & " ドライブは準備ができていません")
             Exit Sub
         End If

@@ -136,7 +136,7 @@ Public Class Form22
 
         Dim targetPath As String = selectfo
         ' A drive with no media ready fails Exists, so the message shows and nothing is listed.
-        If (System.IO.Directory.Exists(targetPath) = False) Then
+        If (System.IO.Directory.Exists(targetPath & "\") = False) Then
             'ドライブの準備ができていない場合は、メッセージを表示して終了
             System.Windows.Forms.MessageBox.Show(targetPath & " ドライブは準備ができていません")
             Exit Sub

@@ -476,10 +476,9 @@ Public Class Form24
         strtype = ip - 1
         '''ページー数の取得
         For j = 1 To ip - 1
-            ' filetype holds lowercase "pdf" or "jpg" whatever the original case. A renamed ".PDF"
-            ' file is therefore opened as ".pdf", which Windows accepts because file names are
-            ' case-insensitive.
-            fname = selectfo & "\" & TextBox1.Text & "_" & j.ToString & "." & filetype(j)
+            ' filetype holds lowercase "pdf" or "jpg" whatever the original case, so the page
+            ' count is read from the file as renamed, which keeps its extension's case.
+            fname = newfnam(j)
             If filetype(j) = "pdf" Then
                 Using P_reader As New PdfReader(fname)
                     int_ps = P_reader.NumberOfPages
@@ -661,7 +660,7 @@ Public Class Form24
             End If
 
         Next
-        objWrit.WriteLine(abstract2)
+        objWrit.Write(abstract2)
         objWrit.Close()
         Label7.Text = ""
         Button5.Visible = False

@@ -151,7 +151,7 @@ Public Class Form28
         Dim ljFolder As String
         ljFolder = selectfo
         ' False also for a drive with no media.
-        If Not Directory.Exists(ljFolder) Then
+        If Not Directory.Exists(ljFolder & "\") Then
             MessageBox.Show(ljFolder & " ドライブは準備ができていません")
         Else
 

@@ -104,7 +104,7 @@ Public Class Form5
         selectfo = e.Node.FullPath
 
         Dim drv As String = selectfo
-        If System.IO.Directory.Exists(drv) = False Then
+        If System.IO.Directory.Exists(drv & "\") = False Then
             MessageBox.Show(drv & " ドライブは準備ができていません")
             Exit Sub
         End If

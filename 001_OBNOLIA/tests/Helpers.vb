@@ -1,6 +1,6 @@
 Friend Module Helpers
     Private WithEvents Dismisser As New Timer With {.Interval = 50}
-    ''' <summary>Message boxes seen by the dismisser, in order.</summary>
+    ''' <summary>Texts of the message boxes seen by the dismisser, in order (Mono keeps it in msgbox_text).</summary>
     Friend Messages As New List(Of String)
 
     ''' <summary>A new empty folder under the system temp folder.</summary>
@@ -18,7 +18,7 @@ Friend Module Helpers
     Private Sub Dismisser_Tick(sender As Object, e As EventArgs) Handles Dismisser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                Messages.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                 f.Close()
             End If
         Next
