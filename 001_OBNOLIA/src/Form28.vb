@@ -331,11 +331,6 @@ Public Class Form28
                         For i = keys(kk) To keye(kk)
                             haket = InStrRev(CStr(chitem(kaneki)), strkey2(i))
                             If haket > 0 Then
-                                ' RB = 2 writes the line once for each group it contains, so "a b"
-                                ' with groups a and b is written twice.
-                                If RB = 2 Then
-                                    srMove.WriteLine(chitem(kaneki))
-                                End If
                                 kwlist = kwlist + 1
                                 Exit For
                             End If
@@ -346,15 +341,13 @@ Public Class Form28
                         haket = InStrRev(CStr(chitem(kaneki)), keyw2(kk))
                         If haket > 0 Then
                             kwlist = kwlist + 1
-                            If RB = 2 Then
-                                srMove.WriteLine(chitem(kaneki))
-                            End If
                         End If
                     Next
                 End If
                 If kwlist > 0 Then
-                    ' RB = 1 writes the line once, only when its matching-term count equals nokey.
-                    If RB = 1 And kwlist = nokey Then
+                    ' RB = 1 writes the line once, only when its matching-group count equals nokey;
+                    ' RB = 2 writes it once when it matches any group.
+                    If (RB = 1 And kwlist = nokey) Or RB = 2 Then
                         srMove.WriteLine(chitem(kaneki))
                     End If
                 End If

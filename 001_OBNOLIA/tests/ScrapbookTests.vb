@@ -90,17 +90,19 @@ Public Class ScrapbookTests
     End Sub
 
     <Fact>
-    Public Sub ScrapbookFileHoldsTheLinesWithEveryGroup()
+    Public Sub ScrapbookFileHoldsTheLinesWithEveryGroupOrAnyGroupOnce()
         Dim library As String = NewFolder(), destination As String = NewFolder()
         Dim source As String = Path.Combine(library, "notes.txt")
         File.WriteAllText(source, "猫とねこ" & vbCrLf & "猫と犬" & vbCrLf & "いぬだけ" & vbCrLf, Text.Encoding.GetEncoding("shift_jis"))
         DismissMessageBoxes()
-        Dim f As New OBNOLIA.Form28 With {.instr1 = "猫 犬", .instr2 = source, .instr3 = "1", .instr4 = "猫,ねこ@犬,いぬ"}
-        f.Show()
-        SelectFolder(f.tvFolders, destination)
-        f.TextBox2.Text = "scrap"
-        f.Button1.PerformClick()
-        f.Close()
-        Assert.Equal({source, "猫と犬"}, Lines(Path.Combine(destination, "scrap.txt")))
+        For Each mode As String In {"1", "2"}
+            Dim f As New OBNOLIA.Form28 With {.instr1 = "猫 犬", .instr2 = source, .instr3 = mode, .instr4 = "猫,ねこ@犬,いぬ"}
+            f.Show()
+            SelectFolder(f.tvFolders, destination)
+            f.TextBox2.Text = "scrap" & mode
+            f.Button1.PerformClick()
+            f.Close()
+            Assert.Equal(If(mode = "1", {source, "猫と犬"}, {source, "猫とねこ", "猫と犬", "いぬだけ"}), Lines(Path.Combine(destination, "scrap" & mode & ".txt")))
+        Next
     End Sub
 End Class
