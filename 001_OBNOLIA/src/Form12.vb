@@ -124,8 +124,10 @@ Public Class Form12
         ' dropped, so "a   b " gives "a" and "b".
         key_text = Replace(key_text, " ", ",")
         key_text = Replace(key_text, "　", ",")
-        key_text = Replace(key_text, ",,", ",")
-        keyw2 = Split(key_text, ",").Where(Function(kw) kw <> "").ToArray()   'キーワード分離
+        Do While InStr(key_text, ",,") > 0
+            key_text = Replace(key_text, ",,", ",")
+        Loop
+        keyw2 = Split(key_text.Trim(","c), ",")   'キーワード分離
         noi = UBound(keyw2)
         ListBox2.Items.Clear()
         no2 = 0
@@ -263,8 +265,10 @@ Public Class Form12
         End If
         key = Replace(key, " ", ",")
         key = Replace(key, "　", ",")
-        key = Replace(key, ",,", ",")
-        keyw2 = Split(key, ",").Where(Function(kw) kw <> "").ToArray()   'キーワード分離
+        Do While InStr(key, ",,") > 0
+            key = Replace(key, ",,", ",")
+        Loop
+        keyw2 = Split(key.Trim(","c), ",")   'キーワード分離
         noi = UBound(keyw2)
         ListBox2.Items.Clear()
         no2 = 0
