@@ -6,9 +6,9 @@ namespace IdrEngine.Tests
 {
 	public class CorrectionTests
 	{
-		static Bitmap Turned(float degrees, params string[] lines)
+		static Bitmap Turned(float degrees, string font, params string[] lines)
 		{
-			Bitmap text = Pages.Text(Pages.Latin, lines), bmp = new Bitmap(text.Width, text.Height);
+			Bitmap text = Pages.Text(font, lines), bmp = new Bitmap(text.Width, text.Height);
 			using (var g = Graphics.FromImage(bmp))
 			{
 				g.Clear(Color.White);
@@ -23,13 +23,14 @@ namespace IdrEngine.Tests
 		{
 			Pages.With(en =>
 			{
-				en.SetBmp(Turned(3, "Skewed text line here", "and a second line below"));
+				en.SetBmp(Turned(3, Pages.Japanese, "吾輩は猫である。名前はまだ無い。どこで生れたか", "とんと見当がつかぬ。何でも薄暗いじめじめした",
+					"所でニャーニャー泣いていた事だけは記憶している。", "吾輩はここで始めて人間というものを見た。", "しかもあとで聞くとそれは書生という人間中で"));
 				Assert.InRange(en.AutoSkew(), -0.06, -0.045);
 				Assert.Equal(0, en.AutoSkew());
 				en.ManualSkew(0.1);
 				Assert.InRange(en.AutoSkew(), -0.11, -0.09);
-				Assert.Contains("Skewed text line here", Pages.Read(en));
-			});
+				Assert.Contains("人間というものを見た", Pages.Read(en).Replace(" ", ""));
+			}, LanguageMode.IDR_LANG_JAPANESE);
 		}
 
 		[Fact]

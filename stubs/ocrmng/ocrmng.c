@@ -252,14 +252,16 @@ static int rotate(double rad)
 }
 int IDRSlopeImageManualCS(double angle) { LOCKED(rotate(angle)); }
 
-/* Rotates by the skew found (radians) when it is clear enough, as Leptonica's deskew does. */
+/* Rotates by the skew found (radians) when it is clear enough. Japanese lines of square glyphs
+ * give Leptonica a confidence of about 2 to 3 where Latin text gives 4 to 6, so the angle is
+ * taken from 2.0 (Leptonica's own deskew waits for 3.0); lines of a few characters stay below. */
 static int auto_skew(double *angle)
 {
     *angle = 0;
     if (!image) return ERR_IMAGE;
     PIX *bin = pixConvertTo1(image, 130);
     l_float32 deg = 0, conf = 0;
-    if (bin && pixFindSkew(bin, &deg, &conf) == 0 && conf >= 3.0 && fabs(deg) >= 0.1) {
+    if (bin && pixFindSkew(bin, &deg, &conf) == 0 && conf >= 2.0 && fabs(deg) >= 0.1) {
         *angle = deg * M_PI / 180;
         rotate(*angle);
     }
