@@ -13,11 +13,15 @@ namespace IdrEngine.Tests
 		}
 
 		[Fact]
-		public void EachCharacterHasItsBoxWidthAndCandidates()
+		public void EachCharacterHasItsBoxWidthColourAndCandidates()
 		{
+			Bitmap page = Pages.Text(Pages.Japanese, "Hello", "猫です");
+			for (int y = 50; y < 130; y++)
+				for (int x = 40; x < 700; x++)
+					if (page.GetPixel(x, y).GetBrightness() < 0.5) page.SetPixel(x, y, Color.FromArgb(200, 0, 0));
 			Pages.With(en =>
 			{
-				en.SetBmp(Pages.Text(Pages.Japanese, "Hello", "猫です"));
+				en.SetBmp(page);
 				IRegion latin = Layout(en, RegionType.TY_CHAR_TEXT, 40, 50, 700, 130)[0, 0];
 				string read = "";
 				int left = 0;
@@ -25,16 +29,19 @@ namespace IdrEngine.Tests
 				{
 					read += (char)c[0].code;
 					Assert.False(c.IsWideChar);
+					Assert.Equal(0xC80000, c.Color);
 					Assert.True(c.Rect.Left >= left && c.Rect.Top >= 50 && c.Rect.Bottom <= 130);
 					left = c.Rect.Left;
 				}
 				Assert.Equal("Hello", read);
 				Assert.Equal(latin.StrCand, read);
-				ICandInf wide = Layout(en, RegionType.TY_CHAR_TEXT, 40, 170, 700, 250)[0, 0].CandTop;
+				IRegion japanese = Layout(en, RegionType.TY_CHAR_TEXT, 40, 170, 700, 250)[0, 0];
+				ICandInf wide = japanese.CandTop;
 				Assert.Equal('猫', (char)wide[0].code);
 				Assert.True(wide.IsWideChar);
 				Assert.Equal(0, wide[9].code);
 				Assert.Throws<IDRException>(() => wide[10]);
+				GC.KeepAlive(japanese);
 			}, LanguageMode.IDR_LANG_JAPANESE);
 		}
 

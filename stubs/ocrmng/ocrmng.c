@@ -41,9 +41,10 @@ typedef struct { int32_t color; int16_t width, style; } TableLine;
 typedef struct { int32_t color; int16_t hAlignment, vAlignment;
                  TableLine left, top, right, bottom; } CellInfo;
 
-/* A recognised region: its characters in reading order. A character's handle is its address. */
+/* A recognised region: its characters in reading order. A character's handle is its address;
+ * its colour is 0xRRGGBB. */
 typedef struct Recog Recog;
-typedef struct { Recog *owner; int index; int x, y, w, h, conf; uint32_t charInf;
+typedef struct { Recog *owner; int index; int x, y, w, h, conf; uint32_t charInf; int32_t colour;
                  int ncand; CharCand cand[MAX_CAND]; } Char;
 struct Recog { int n, cap; Char *chars; };
 /* A table: one row, one cell covering the table; it owns the recognitions of its cell. */
@@ -126,7 +127,7 @@ int IDRInitJCharRecogCS(int nSize)
 
 int IDRInitHandCharRecogCS(void) { return IDRInitJCharRecogCS(0); }
 
-int IDRTerminateJCharRecog(void)
+static int close_recog_models(void)
 {
     pthread_mutex_lock(&lock);
     close_model(&api);
@@ -138,7 +139,7 @@ int IDRTerminateJCharRecog(void)
 void IDRTerminateCS(void)
 {
     pthread_mutex_lock(&lock);
-    IDRTerminateJCharRecog();
+    close_recog_models();
     close_model(&osd);
     set_image(NULL);
     pthread_mutex_unlock(&lock);
@@ -149,7 +150,7 @@ static int set_language(int64_t lang)
     if (lang != 0 && lang != 1) return ERR_PARAMETER;
     int open = api != NULL;
     language = (int)lang;
-    IDRTerminateJCharRecog();
+    close_recog_models();
     return open ? IDRInitJCharRecogCS(0) : 0;
 }
 int IDRSetLanguageCS(int64_t lang) { LOCKED(set_language(lang)); }
@@ -213,6 +214,12 @@ static int dib_image(const uint8_t *dib, int xres, int yres)
     PIX *pix = pixReadMemBmp(bmp, total);
     free(bmp);
     if (!pix) return ERR_F_DATA;
+    if (bpp == 32) {   /* Leptonica 1.82 keeps a 32-bit BMP's B, G, R order: red and blue swap back */
+        PIX *red = pixGetRGBComponent(pix, COLOR_RED), *blue = pixGetRGBComponent(pix, COLOR_BLUE);
+        pixSetRGBComponent(pix, blue, COLOR_RED);
+        pixSetRGBComponent(pix, red, COLOR_BLUE);
+        pixDestroy(&red); pixDestroy(&blue);
+    }
     if (xres > 0) pixSetResolution(pix, xres, yres > 0 ? yres : xres);
     set_image(pix);
     return 0;
@@ -485,6 +492,29 @@ void IDRSetUserDefineCharCS(const char *uc)
 
 static int wide(unsigned u) { return u >= 0x100 && !(u >= 0xFF61 && u <= 0xFF9F); }
 
+/* The mean colour (0xRRGGBB) of the dark pixels in the box of the image; 0 when there are none. */
+static int32_t ink_colour(int x, int y, int w, int h)
+{
+    BOX *b = boxCreate(x, y, w, h);
+    PIX *clip = b ? pixClipRectangle(image, b, NULL) : NULL;
+    PIX *rgb = clip ? pixConvertTo32(clip) : NULL, *bin = clip ? pixConvertTo1(clip, 128) : NULL;
+    double sum[3] = { 0, 0, 0 };
+    int n = 0;
+    for (int j = 0; rgb && bin && j < pixGetHeight(bin); j++)
+        for (int i = 0; i < pixGetWidth(bin); i++) {
+            l_uint32 dark = 0, v = 0;
+            l_int32 r, g, bl;
+            pixGetPixel(bin, i, j, &dark);
+            if (!dark) continue;
+            pixGetPixel(rgb, i, j, &v);
+            extractRGBValues(v, &r, &g, &bl);
+            sum[0] += r; sum[1] += g; sum[2] += bl; n++;
+        }
+    boxDestroy(&b); pixDestroy(&clip); pixDestroy(&rgb); pixDestroy(&bin);
+    if (!n) return 0;
+    return (int32_t)(sum[0] / n + 0.5) << 16 | (int32_t)(sum[1] / n + 0.5) << 8 | (int32_t)(sum[2] / n + 0.5);
+}
+
 static Char *add_char(Recog *rg, unsigned code, int x, int y, int w, int h, int conf)
 {
     if (rg->n == rg->cap) rg->chars = realloc(rg->chars, (rg->cap = rg->cap * 2 + 16) * sizeof(Char));
@@ -492,6 +522,7 @@ static Char *add_char(Recog *rg, unsigned code, int x, int y, int w, int h, int 
     memset(c, 0, sizeof *c);
     c->x = x; c->y = y; c->w = w; c->h = h; c->conf = conf < 0 ? 0 : conf;
     c->charInf = (wide(code) ? 0 : HALF_WIDTH) | (c->conf >= CONFIRMED_AT ? CONFIRMED : 0);
+    c->colour = w > 0 && h > 0 ? ink_colour(x, y, w, h) : 0;
     c->cand[0] = (CharCand){ (int16_t)code, (uint32_t)c->conf };
     c->ncand = 1;
     return c;
@@ -615,7 +646,7 @@ void IDRFreeCandInfCS(uint64_t hTop)
 
 static void fill(CSCandInf *c, Char *ch)
 {
-    *c = (CSCandInf){ (uint64_t)(uintptr_t)ch, ch->x, ch->y, ch->w, ch->h, ch->charInf, 0, ch->h, 0 };
+    *c = (CSCandInf){ (uint64_t)(uintptr_t)ch, ch->x, ch->y, ch->w, ch->h, ch->charInf, ch->colour, ch->h, 0 };
 }
 
 int IDRCreateRecogCS(CSCandInf *cand, uint64_t hThis)
