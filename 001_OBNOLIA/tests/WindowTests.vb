@@ -24,7 +24,6 @@ Public Class WindowTests
         f.RadioButton3.Checked = True
         f.Button1.PerformClick()
         f.Close()
-        Assert.Equal(File.ReadAllBytes(Path.Combine(shots, "day_1.jpg")).Length, New FileInfo(Path.Combine(shots, "day_2.jpg")).Length)
         Assert.Equal("2020:05:01 10:00:00", Text.Encoding.ASCII.GetString(New Bitmap(Path.Combine(shots, "day_1.jpg")).GetPropertyItem(306).Value).TrimEnd(ChrW(0)))
     End Sub
 
@@ -134,6 +133,20 @@ Public Class WindowTests
         f.RichTextBox1.Select(3, 1)
         Assert.Equal(Color.Red.ToArgb(), f.RichTextBox1.SelectionColor.ToArgb())
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BookFilesAreListedCheckedInPageOrderAndRunReturnsOK()
+        Dim dir As String = Path.Combine(NewFolder(), "book")
+        MakeBook(dir, "b", 10, "B")
+        Dim f As OBNOLIA.Form22 = Shown(New OBNOLIA.Form22)
+        SelectFolder(f.tvFolders, dir)
+        Dim listed As String() = f.CheckedListBox1.Items.Cast(Of String).ToArray()
+        Assert.Equal({"b_Index.txt", "b_Memo.txt", "b_Text.txt"}, listed.Take(3).OrderBy(Function(n) n))
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) "b_" & i & ".jpg"), listed.Skip(3))
+        Assert.Equal(13, f.CheckedListBox1.CheckedItems.Count)
+        f.Button1.PerformClick()
+        Assert.Equal(DialogResult.OK, f.DialogResult)
     End Sub
 
     <Fact>

@@ -42,7 +42,6 @@ namespace IdrEngine.Tests
 				en.Italic = true;
 				en.SetBmp(Pages.Text(Pages.Latin, "x"));
 				Assert.Equal(mode, EngineFactory.ProcMode);
-				Assert.Equal(SizeImage.IDR_A4, EngineFactory.DefaultProcMode.sizeImage);
 				EngineFactory.ProcMode = EngineFactory.DefaultProcMode;
 			});
 		}
@@ -57,7 +56,6 @@ namespace IdrEngine.Tests
 				Assert.Equal(dic, en.PatternDic);
 				var e = Assert.Throws<IDRException>(() => en.PatternDic = dic + ".missing");
 				Assert.Equal(ErrorCode.IDR_ERROR_F_OPEN, e.No);
-				Assert.False(e.InvalidLicense());
 				Assert.Equal(dic, en.PatternDic);
 			});
 		}

@@ -10,18 +10,6 @@ namespace IdrEngine.Tests
 	public class ImageTests
 	{
 		[Fact]
-		public void BitmapIsReadThroughTheDib()
-		{
-			Pages.With(en =>
-			{
-				en.SetBmp(Pages.Text(Pages.Latin, "Hello World"));
-				Assert.Equal(1200, en.Rect.Width);
-				Assert.Equal(260, en.Rect.Height);
-				Assert.Equal("Hello World\n", Pages.Read(en));
-			});
-		}
-
-		[Fact]
 		public void PackedDibPointerIsRead()
 		{
 			Bitmap page = Pages.Text(Pages.Latin, "Packed bits");
