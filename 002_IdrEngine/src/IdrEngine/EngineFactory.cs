@@ -29,6 +29,10 @@ namespace IdrEngine
         /// call to have any effect.
         /// </summary>
         static private bool     m_hand = false;
+        /// <summary>
+        /// Guards the first build, so that two first callers build one engine.
+        /// </summary>
+        static private readonly object m_create = new object();
 
         #region "Function"
         /// <summary>
@@ -39,9 +43,12 @@ namespace IdrEngine
         {
             // Builds the engine with the handwriting flag as it stands now. Setting Hand later
             // does not rebuild the engine.
-            if (SingletonEngine == null)
+            lock (m_create)
             {
-                SingletonEngine = new Engine(m_hand);
+                if (SingletonEngine == null)
+                {
+                    SingletonEngine = new Engine(m_hand);
+                }
             }
             // The busy check and the set happen under one lock, so two callers cannot both see
             // bBusy as false and both get the engine.
