@@ -346,6 +346,7 @@ Public Class Form19
         stra = ""
         For Each subFolder In dir.GetDirectories()
             stra = stra + subFolder.Name + "&"
+            If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
             foname(nofo) = subFolder.Name
             nofo = nofo + 1
         Next
@@ -415,6 +416,7 @@ Public Class Form19
         stra = ""
         For Each subFolder In dir.GetDirectories()
             stra = stra + subFolder.Name + "&"
+            If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
             foname(nofo) = subFolder.Name
             nofo = nofo + 1
         Next
@@ -800,21 +802,13 @@ Public Class Form19
                         End If
                     End If
                 Loop
+                sr.Close()
+                sr2.Close()
             End If
 
             ' Sheet mode scans the text in windows of three consecutive lines. A hit is reported
             ' by its line number counted from 1.
             If instr3 = 4 Then
-                ' These flags are set once per book, so a criterion met in any window stays met
-                ' for later windows.
-                flagn2 = 2
-                flagn1 = 2
-                flagkw = 2
-                flaggps = 2
-                If iys = 0 And ims = 0 And ids = 0 Then flagn2 = 0
-                If gs = 0 And ge = 0 Then flagn1 = 0
-                If strGPS = ",," Then flaggps = 0
-                If noi = 0 Then flagkw = 0
                 inashuku2 = ""
                 intext = sr.ReadToEnd()
                 sr.Close()
@@ -826,6 +820,16 @@ Public Class Form19
                 ' Windows start at 0 through nog-3. For example, 10 split lines (nog = 9) give
                 ' windows starting at 0..6.
                 For i9 = 0 To nog - 3
+                    ' The flags are set for each window, so a criterion met in one window does not
+                    ' carry over to later windows.
+                    flagn2 = 2
+                    flagn1 = 2
+                    flagkw = 2
+                    flaggps = 2
+                    If iys = 0 And ims = 0 And ids = 0 Then flagn2 = 0
+                    If gs = 0 And ge = 0 Then flagn1 = 0
+                    If strGPS = ",," Then flaggps = 0
+                    If noi = 0 Then flagkw = 0
                     nohitt24(0) = 0
                     For i = 0 To noi
                         inside = linea(i9) + linea(i9 + 1) + linea(i9 + 2)
@@ -1099,6 +1103,7 @@ Public Class Form19
         Dim sr, sr2, sr3 As System.IO.StreamReader
         Dim LINEA4(), linea5(), EBnam2 As String
         Dim siz, k, iv, noo, noi2, ic1, eppn, m, N, no1, sizo As Integer
+        Dim instr2 As String = Me.instr2, instr4 As String
 
 
 
@@ -1133,8 +1138,8 @@ Public Class Form19
         If System.IO.File.Exists(Indexnam1) = True Then
             k = 1
             INDAI = ""
-            ' instr4 and instr2 are reused as scratch from here on: instr4 holds the hit count and
-            ' instr2 the source book path without extension.
+            ' The local instr4 and instr2 hold, from here on, the hit count and the source book path
+            ' without extension; the fields keep the search settings for the next search.
             instr4 = CStr(nohit)
             instr2 = selectfo + "\" + EBnam
 
@@ -1215,7 +1220,7 @@ Public Class Form19
                             strline4 = strline4.Remove(0, ic1 + 1)
                             ' The memo line records the page's source as "orig.6@<book
                             ' folder>\<book>_<page>.<ext>" ahead of the source memo text.
-                            strWrite = CStr(jto) + "&orig.6@" + selectfo + "\" + teamA(i) + "：" + strline4 + "&"
+                            strWrite = CStr(jto) + "&orig.6@" + selectfo + "\" + teamA(i) + "&" + strline4 + "&"
 
                             ' Collapses the double "&" left when the source memo text is empty or
                             ' starts with "&".
@@ -1518,6 +1523,7 @@ Public Class Form19
         Dim File1(10000), File3(10000) As String
         Dim DIS2 As New System.IO.DirectoryInfo(Foldername + "\")
         Dim FN2 As String
+        Dim fext As String = ""
 
         Dim linea3() As String
         Dim fileSpath, fileNpath As String
@@ -1537,20 +1543,19 @@ Public Class Form19
             fileSpath = Foldername + "\" + EBname + "_" + CStr(k1) + ".jpg"
             fileNpath = Foldername + "\" + EBname + "_" + CStr(k1) + ".pdf"
 
-            ' The pdf check runs second, so a pdf wins when both extensions exist. instr3 is
-            ' reused here as the extension.
+            ' The pdf check runs second, so a pdf wins when both extensions exist.
             If System.IO.File.Exists(fileSpath) = True Then
                 NUA = fileSpath
-                instr3 = "jpg"
+                fext = "jpg"
             End If
 
             If System.IO.File.Exists(fileNpath) = True Then
                 NUA = fileNpath
-                instr3 = "pdf"
+                fext = "pdf"
             End If
 
-            NUF1 = Foldername + FN2 + "_" + CStr(w) + "." + instr3
-            NUF3 = Foldername + "\" + EBname + "_" + CStr(w) + "." + instr3
+            NUF1 = Foldername + FN2 + "_" + CStr(w) + "." + fext
+            NUF3 = Foldername + "\" + EBname + "_" + CStr(w) + "." + fext
 
             File1(w) = NUF1
             File3(w) = NUF3

@@ -127,7 +127,7 @@ Public Class Form12
         Do While InStr(key_text, ",,") > 0
             key_text = Replace(key_text, ",,", ",")
         Loop
-        keyw2 = Split(key_text.Trim(","c), ",")   'キーワード分離
+        keyw2 = Split((key_text & "").Trim(","c), ",")   'キーワード分離
         noi = UBound(keyw2)
         ListBox2.Items.Clear()
         no2 = 0
@@ -142,7 +142,7 @@ Public Class Form12
             k = 0
             Do Until k > noi
                 plkey = InStrRev(str2, keyw2(k))
-                If plkey > 0 Then
+                If plkey > 0 AndAlso keyw2(k) <> "" Then
                     jj = jj + 1    'キーワードの数
                 End If
                 k = k + 1
@@ -199,6 +199,10 @@ Public Class Form12
                         MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
                         Exit Sub
                     End If
+                    If InStr(P1, "#") >= 1 And P1.Length < 7 Then
+                        MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
+                        Exit Sub
+                    End If
                     ' Six hex digits: "FF8000" becomes "&HFF", "&H80" and "&H00", which the
                     ' implicit string-to-Integer conversion reads as 255, 128 and 0.
                     If P1.Length = 6 Then
@@ -221,7 +225,11 @@ Public Class Form12
                     keywindex = InStr(P1, " ")
                     If keywindex >= 1 Then
                         Dim g() As String
-                        g = Split(P1)
+                        g = P1.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                        If UBound(g) < 2 Then
+                            MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
+                            Exit Sub
+                        End If
                         If g(0) >= 256 Then
                             MsgBox("赤の数値が２５６を越えています。２５５以下の数値を用いてください。")
                             Exit Sub
@@ -280,7 +288,7 @@ Public Class Form12
             k = 0
             Do Until k > noi
                 plkey = InStrRev(str2, keyw2(k))
-                If plkey > 0 Then
+                If plkey > 0 AndAlso keyw2(k) <> "" Then
                     jj = jj + 1    'キーワードの数
                 End If
                 k = k + 1
@@ -331,6 +339,7 @@ Public Class Form12
         Dim plkey As Integer
         Dim i, j As Integer
         Dim keywindex As Integer
+        If ListBox2.SelectedIndex < 0 Then Exit Sub
         WebBrowser1.Navigate("")
         FullPath = EBnam & "#page=" & ListBox2.Text
         WebBrowser1.Navigate("")
@@ -361,6 +370,10 @@ Public Class Form12
                         MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
                         Exit Sub
                     End If
+                    If InStr(a1, "#") >= 1 And a1.Length < 7 Then
+                        MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
+                        Exit Sub
+                    End If
                     If a1.Length = 6 Then
                         b1 = "&H" & a1.Substring(0, 2)
                         b2 = "&H" & a1.Substring(2, 2)
@@ -377,7 +390,11 @@ Public Class Form12
                     keywindex = InStr(a1, " ")
                     If keywindex >= 1 Then
                         Dim h() As String
-                        h = Split(a1)
+                        h = a1.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                        If UBound(h) < 2 Then
+                            MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
+                            Exit Sub
+                        End If
                         If h(0) >= 256 Then
                             MsgBox("赤の数値が２５６を越えています。２５５以下の数値を用いてください。")
                             Exit Sub

@@ -130,8 +130,8 @@ Public Class Form14
                 ' excluded too.
                 ic1 = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") _
                         + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") _
-                        + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users") + InStr(stra, "Recovery") _
-                        + InStr(stra, "Config.Msi")
+                        + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users") + InStr(selectfo, "Recovery") _
+                        + InStr(selectfo, "Config.Msi")
                 ' While the destination radio button is selected, a node selection only updates
                 ' Label10 and does not relist books.
                 If istep = 2 Then
@@ -162,8 +162,8 @@ Public Class Form14
             Else
                 ic1 = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") _
                         + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") _
-                        + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users") + InStr(stra, "Recovery") _
-                        + InStr(stra, "Config.Msi")
+                        + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users") + InStr(selectfo, "Recovery") _
+                        + InStr(selectfo, "Config.Msi")
                 If ic1 < 1 Then
                     ListFolderItems2(e.Node.FullPath)
                 Else
@@ -201,6 +201,7 @@ Public Class Form14
             Else
                 ic2 = 0
                 '対象フォルダーの場合
+                If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
                 foname(nofo) = stra
 
                 Dim fix As New System.IO.FileInfo(stra)
@@ -284,6 +285,7 @@ Public Class Form14
             For Each dsub In di.GetDirectories()
                 stra = stra & dsub.Name & "&"
                 '対象フォルダーの場合
+                If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
                 foname(nofo) = dsub.Name
                 nofo = nofo + 1
             Next
@@ -1099,6 +1101,7 @@ Public Class Form14
         '項目を描く
         e.Graphics.DrawString(s, e.Font, fontBrush, New RectangleF(e.Bounds.X, _
             e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        If sc <> "ん" Then fontBrush.Dispose()
         'フォーカスを表す四角形を描く
         e.DrawFocusRectangle()
     End Sub

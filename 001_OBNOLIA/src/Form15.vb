@@ -136,6 +136,7 @@ Public Class Form15
         Dim i As Integer = 0
         Dim str As String = ""
         Dim fname As String
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         fname = selectfo & "\" & ListBox1.Text
         FullPath = fname
         GetCode()

@@ -200,6 +200,8 @@ Public Class Form18
         i1 = (InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users"))
         If i1 < 1 Then
             ListFolderItems(e.Node.FullPath)
+        Else
+            ListBox1.Items.Clear()
         End If
         If (RadioButton1.Checked = True) Then
             Label13.Text = e.Node.FullPath
@@ -237,7 +239,7 @@ Public Class Form18
             For Each DIC In di.GetDirectories
                 stra = DIC.Name
                 ListBox1.Items.Add(DIC.Name)
-                ' More than 1001 subfolders overflow foname.
+                If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
                 foname(nofo) = stra
                 nofo = nofo + 1
             Next
@@ -542,7 +544,7 @@ Public Class Form18
                         ' the rows read so far, and Button1 stays hidden.
                         If limax = 1 Then
                             MessageBox.Show("変更後のフォルダ名が、ありません。")
-
+                            strm.Close()
                             Exit Sub
                         End If
                         If limax = 2 Then
@@ -553,6 +555,9 @@ Public Class Form18
                         End If
                         If limax = 4 Then
                             hentai = artmp(1) & "&" & artmp(2) & "&" & artmp(3)
+                        End If
+                        If limax > 4 Then
+                            hentai = Replace(Mid(liner, Len(artmp(0)) + 2), ",", "&")
                         End If
                         ListBox1.Items.Add(hentai)
                         ' namin and namout are filled here but only namout1 and namout2 are used
@@ -602,9 +607,7 @@ Public Class Form18
                     ListBox1.Items.Clear()
                     For i = 0 To (ic - 1)
                         itemname1 = namout1(i)
-                        ' Every first column must be non-empty, because Substring(0, 1) needs at
-                        ' least one character.
-                        as4 = itemname1.Substring(0, 1)
+                        as4 = Mid(itemname1, 1, 1)
                         If as4 = "ん" Then
                             as11 = itemname1.Substring(1)
                             namout1(i) = as11
@@ -680,7 +683,11 @@ Public Class Form18
                         liner = strm2.ReadLine
                         artmp = Split(liner, ",")
                         limax = artmp.Length
-
+                        If limax = 1 Then
+                            MessageBox.Show("変更後のフォルダ名が、ありません。")
+                            strm2.Close()
+                            Exit Sub
+                        End If
                         If limax = 2 Then
                             hentai = artmp(1)
                         End If
@@ -689,6 +696,9 @@ Public Class Form18
                         End If
                         If limax = 4 Then
                             hentai = artmp(1) & "&" & artmp(2) & "&" & artmp(3)
+                        End If
+                        If limax > 4 Then
+                            hentai = Replace(Mid(liner, Len(artmp(0)) + 2), ",", "&")
                         End If
                         ListBox1.Items.Add(hentai)
                         namin(ic) = selectfo & "\" & artmp(0)
@@ -731,7 +741,7 @@ Public Class Form18
                     ListBox1.Items.Clear()
                     For i = 0 To (ic - 1)
                         itemname1 = namout1(i)
-                        as4 = itemname1.Substring(0, 1)
+                        as4 = Mid(itemname1, 1, 1)
                         If as4 = "ん" Then
                             as11 = itemname1.Substring(1)
                             namout1(i) = as11
@@ -771,7 +781,7 @@ Public Class Form18
 
     ''' <summary>
     ''' Draws each item as owner-drawn text so that a leading "ん" appears as red text without the
-    ''' marker. Items must be non-empty because of Substring(0, 1).
+    ''' marker.
     ''' </summary>
     Private Sub ListBox1_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ListBox1.DrawItem
         Dim b As Brush
@@ -787,7 +797,7 @@ Public Class Form18
         e.DrawBackground()
 
         itemname = CType(ListBox1.GetItemText(ListBox1.Items(e.Index)), String)
-        selban = itemname.Substring(0, 1)
+        selban = Mid(itemname, 1, 1)
         If selban = "ん" Then
             b = Brushes.Red
             itemname = itemname.Substring(1)
@@ -796,6 +806,7 @@ Public Class Form18
 
         End If
         e.Graphics.DrawString(itemname, e.Font, b, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        If selban <> "ん" Then b.Dispose()
 
         'フォーカスを描画する
         e.DrawFocusRectangle()
@@ -815,7 +826,7 @@ Public Class Form18
         e.DrawBackground()
 
         itemname = CType(ListBox2.GetItemText(ListBox2.Items(e.Index)), String)
-        selban = itemname.Substring(0, 1)
+        selban = Mid(itemname, 1, 1)
         If selban = "ん" Then
             b = Brushes.Red
             itemname = itemname.Substring(1)
@@ -824,6 +835,7 @@ Public Class Form18
 
         End If
         e.Graphics.DrawString(itemname, e.Font, b, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        If selban <> "ん" Then b.Dispose()
 
         'フォーカスを描画する
         e.DrawFocusRectangle()

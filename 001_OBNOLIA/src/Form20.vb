@@ -218,7 +218,11 @@ Public Class Form20
         ' as part of a longer name, blocks the listing.
         a = (InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users"))
         If a < 1 Then
-            ListFolderItems(e.Node.FullPath)
+            Try
+                ListFolderItems(e.Node.FullPath)
+            Catch ex As UnauthorizedAccessException
+                MsgBox(ex.Message)
+            End Try
         Else
             ListBox2.Items.Clear()
             MsgBox("このフォルダのファイル一覧は、表示しません。")

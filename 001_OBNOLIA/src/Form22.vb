@@ -304,6 +304,7 @@ Public Class Form22
             stra = stra & df.Name & "&"
             ' foname and finame are filled from index 0, and their upper bounds are 1000 and
             ' 20000.
+            If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
             foname(nofo) = df.Name
             nofo = nofo + 1
         Next
@@ -453,7 +454,7 @@ Public Class Form22
             ' もし追加のフォルダがすでにindexを含んでいるなら
             'Origindexの末尾にインポートされたすべてだを加えるようにする。
             c1 = 1
-            strh = ""
+            strh = vbLf
             instr4 = nohit
             instr2 = selectfo & "\" & EBnam
 
@@ -463,10 +464,10 @@ Public Class Form22
             Dim sr1o As System.IO.StreamReader = New System.IO.StreamReader( _
                                  Orignam, System.Text.Encoding.GetEncoding("Shift-JIS"))
 
-            ' strh joins the Orig lines with no separator and is used only for substring tests. c1
-            ' ends as the line count.
+            ' strh holds the Orig lines, each followed by a line feed, and is used only for
+            ' whole-line substring tests. c1 ends as the line count.
             Do While sr1o.EndOfStream <> True
-                strh = strh & sr1o.ReadLine()
+                strh = strh & sr1o.ReadLine() & vbLf
                 c1 += 1
             Loop
             c1 = c1 - 1
@@ -480,7 +481,7 @@ Public Class Form22
                 pg = pgn(i + 1)
                 fnam = EBnam & "_" & pg & "." & ftype(i + 1)
                 ' A source name already present in Orig is neither copied nor indexed again.
-                cnt = InStrRev(strh, fnam)
+                cnt = InStrRev(strh, vbLf & fnam & vbLf)
                 If cnt <= 0 Then
                     'コピー操作を行う
                     c2 = c2 + 1
@@ -510,15 +511,15 @@ Public Class Form22
             ' Line i of the source Index, Text and Memo files belongs to source page i. The three
             ' readers advance together, and a shorter Text or Memo file yields Nothing, which is
             ' written as an empty body.
+            ck = c1
             Do While sr1.EndOfStream <> True
                 inst = sr1.ReadLine()
                 intt = sr2.ReadLine()
                 memt = sr3.ReadLine()
-                ck = c1
                 For j = 0 To instr4 - 1
                     pg = pgn(j + 1)
                     fnam = EBnam & "_" & pg & "." & ftype(j + 1)
-                    cnt = InStrRev(strh, fnam)
+                    cnt = InStrRev(strh, vbLf & fnam & vbLf)
                     If cnt <= 0 Then
                         nof = pgn(j + 1)
                         ' Each written line has the form "number&EBnam：body".
@@ -738,7 +739,7 @@ Public Class Form22
                     If ok2 <> ok3 Then
                         If orcou(io5) > orcou(ip3) Then
 
-                            If io5 = od4 Then
+                            If kk2(ik + 1) = io5 Then
                                 GoTo lirpp2
                             End If
 

@@ -9,7 +9,7 @@ Public Class Form23
 
     ''' <summary>
     ''' Afcstr, Afcstr2, SelAfc, AfcNo and AfcNo2 are used from index 1 upward and index 0 stays
-    ''' unused, so each holds at most 2000 entries.
+    ''' unused, so each holds 2000 entries. CheckAfc enlarges SelAfc when a keyword has more variants.
     ''' </summary>
     Public Afcstr(2000) As String
     Public Afcstr2(2000) As String
@@ -170,8 +170,9 @@ Public Class Form23
             strall = strall + stre + ","
         End If
 
-        ' s1 has room for 20 characters, so the keyword must not be longer than that.
+        ' s1, s2, a3 and b3 have room for 20 characters and grow for a longer keyword.
         len = instr0.Length
+        If len > 20 Then ReDim s1(len), s2(len), a3(len), b3(len)
         For j = 1 To len
             s1(j) = Mid$(instr0, j, 1)
         Next
@@ -194,6 +195,12 @@ Public Class Form23
             Next
         Next
 
+        ' SelAfc grows to hold every combination, the product of the variant counts.
+        qqa = 1
+        For j = 1 To Math.Min(ic, 8)
+            qqa = qqa * a3(j)
+        Next
+        If Nosel + qqa > UBound(SelAfc) Then ReDim Preserve SelAfc(Nosel + qqa)
         ' Builds every combination for up to 8 matched characters; any further matches stay
         ' unchanged. Rows with 3 and 2 variants give 3 × 2 = 6 candidates. If nothing matched,
         ' a3(1) is 0 and no loop runs.

@@ -153,7 +153,11 @@ Public Class Form24
         ' "D:\MyUsers" is also refused.
         ai = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
         If ai < 1 Then
-            ListFolderItems(e.Node.FullPath)
+            Try
+                ListFolderItems(e.Node.FullPath)
+            Catch ex As UnauthorizedAccessException
+                MsgBox(ex.Message)
+            End Try
         Else
             ListBox1.Items.Clear()
             MsgBox("このフォルダのファイル一覧は、表示しません。")
@@ -184,6 +188,7 @@ Public Class Form24
         di = New IO.DirectoryInfo(FolderPath & "\")
         For Each diFolder In di.GetDirectories()
             stra = stra & diFolder.Name & "&"
+            If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
             foname(nofo) = diFolder.Name
             nofo = nofo + 1
         Next
@@ -335,7 +340,7 @@ Public Class Form24
         For j = 0 To nofi - 1
             strc = Split(finame(j), ".")
             For k = 0 To 5
-                If strc(1) = strItems(k) Then
+                If UBound(strc) > 0 AndAlso strc(1) = strItems(k) Then
                     newfnam(nofi1) = finame(j)
                     filetyp1(nofi1) = strc(0)
                     filetyp2(nofi1) = k
@@ -374,7 +379,7 @@ Public Class Form24
             Next
             ' strc is reused, so after a match it holds the split base name. The remaining k tests
             ' and this "txt" test see that, not the extension.
-            If strc(1) = "txt" Then
+            If UBound(strc) > 0 AndAlso strc(1) = "txt" Then
                 filetyp5(nofi2) = finame(j)
                 nofi2 = nofi2 + 1
             End If
@@ -742,7 +747,7 @@ Public Class Form24
                 Label5.Text = "処理中です。残りは" & j.ToString + "％です。"
 
             End If
-            fname1 = selectfo + "\" + TextBox1.Text + "_" + i.ToString() + typeno1
+            fname1 = selectfo + "\" + TextBox1.Text + "_" + i.ToString() + "." + typeno1
             Dim objBmp As New Bitmap(fname1.Replace("\", IO.Path.DirectorySeparatorChar))
             For Each objImg As System.Drawing.Imaging.PropertyItem In objBmp.PropertyItems
                 If objImg.Id = 306 And objImg.Type = 2 Then
@@ -802,13 +807,13 @@ Public Class Form24
         Dim fname1 As String
 
         strtype = ""
-        ' finame comes from the last ListFolderItems call, and page i must appear at finame(i).
-        ' The loop stops at the first miss and prefixes the count i - 1, giving "count,p1,p2,...".
+        ' finame comes from the last ListFolderItems call, and page i must appear at finame(i - 1).
+        ' The count of pages found is put in front, giving "count,p1,p2,...".
         For i = 1 To nofi - 1
             pknum = stridx(0) & "_" & i
-            j = InStr(finame(i), pknum)
+            j = InStr(finame(i - 1), pknum)
             If j > 0 Then
-                k = InStr(finame(i), "pdf")
+                k = InStr(finame(i - 1), "pdf")
                 If k > 0 Then
                     fname1 = selectfo & "\" & pknum & ".pdf"
                     Using P_reader As New PdfReader(fname1)
@@ -824,6 +829,7 @@ Public Class Form24
                 Exit For
             End If
         Next
+        If strtype = "" OrElse strtype.StartsWith(",") Then strtype = (i - 1).ToString() + strtype
         ' gsInfo is "folder,document name,count,pages...".
         Form7.gsInfo = selectfo & "," & TextBox1.Text + "," + strtype
         Form7.Show()

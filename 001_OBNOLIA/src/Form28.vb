@@ -43,8 +43,10 @@ Public Class Form28
         str1 = instr1
         str1 = Replace(str1, " ", ",")
         str1 = Replace(str1, "　", ",")
-        str1 = Replace(str1, ",,", ",")
-        keyw2 = Split(str1, ",")
+        Do While InStr(str1, ",,") > 0
+            str1 = Replace(str1, ",,", ",")
+        Loop
+        keyw2 = Split(str1.Trim(","c), ",")
         noi = UBound(keyw2)
         nokey = noi + 1
         ' CInt throws if instr3 is not numeric.
@@ -160,7 +162,11 @@ Public Class Form28
             ' e.g. "MyWindows".
             noselect = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
             If noselect < 1 Then
-                ListFolderItems(e.Node.FullPath)
+                Try
+                    ListFolderItems(e.Node.FullPath)
+                Catch ex As UnauthorizedAccessException
+                    MsgBox(ex.Message)
+                End Try
             Else
                 ListBox1.Items.Clear()
                 MsgBox("このフォルダのファイル一覧は、表示しません。")

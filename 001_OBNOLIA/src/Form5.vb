@@ -127,7 +127,11 @@ Public Class Form5
 
         End If
 
-        ListFolderItems(e.Node.FullPath)
+        Try
+            ListFolderItems(e.Node.FullPath)
+        Catch ex As UnauthorizedAccessException
+            MsgBox(ex.Message)
+        End Try
 
 
     End Sub
@@ -147,6 +151,7 @@ Public Class Form5
         stra = ""
         For Each Subfo As DirectoryInfo In Folder.GetDirectories()
             stra = stra & Subfo.Name & "&"
+            If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
             foname(nofo) = Subfo.Name
             nofo = nofo + 1
         Next
@@ -268,10 +273,10 @@ Public Class Form5
                 ListBox1.Items.Add(finame(j))
                 'ファイル名の格納
                 finame2(ipp) = finame(j)
-                ' naiyou keeps only the text before the first period, and element(1) later takes
-                ' the text after it, so names are expected to hold exactly one period.
+                ' naiyou keeps the text before the last period, and the last element of the split
+                ' later gives the extension, so "a.b.jpg" gives "a.b" and ".jpg".
                 mojiretu = Split(finame(j), kame)
-                naiyou(ipp) = mojiretu(0)
+                naiyou(ipp) = IO.Path.GetFileNameWithoutExtension(finame(j))
                 ipp = ipp + 1
             Next
 
@@ -380,6 +385,7 @@ Public Class Form5
                     ' Integer rounds any fraction.
                     k = Val(TextBox2.Text)
                     kk = Val(TextBox3.Text)
+                    If kk = 0 Then kk = 1
                     For j = 1 To ip - 1
                         nn = shou2(j)
                         ' Start k and step kk give k, k+kk, k+2kk and so on; start 1 with step 2
@@ -387,7 +393,7 @@ Public Class Form5
                         n1 = k + (j - 1) * kk
 
                         element = Split(finame2(nn), ".")
-                        shouhen = "." & element(1)
+                        shouhen = "." & element(UBound(element))
 
                         fname = selectfo & "\" & naiyou(nn) & shouhen
                         ListBox1.Items.Add(naiyou(nn))
@@ -464,6 +470,8 @@ Public Class Form5
                             End If
                         Next p
                         img.Dispose()
+                        ' A JPEG without the tag is dated by its last-write time, as a PDF is.
+                        If imgExif = "" Then imgExif = File.GetLastWriteTime(fname2).ToString().Replace("/", ":")
 
                     End If
 
@@ -523,12 +531,13 @@ Public Class Form5
             mvkg = "tenpofile"
             k = Val(TextBox2.Text)
             kk = Val(TextBox3.Text)
+            If kk = 0 Then kk = 1
 
             For j = 1 To ip
                 nn = shou2(j)
                 n1 = k + (j - 1) * kk
                 element = Split(finame2(nn), ".")
-                shouhen = "." & element(1)
+                shouhen = "." & element(UBound(element))
                 shou = InStrRev(finame2(nn), ".jpg") + InStrRev(finame2(nn), ".JPG")
                 If shou > 0 Then
                     fext = ".jpg"
@@ -666,6 +675,7 @@ Public Class Form5
         End If
         '文字列は、めいいっぱい大きくて、よい(Rectangle)と思います。
         e.Graphics.DrawString(s, e.Font, foreBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        If fs1 <> "ん" Then foreBrush.Dispose()
         'フォーカス枠を描画
         e.DrawFocusRectangle()
     End Sub

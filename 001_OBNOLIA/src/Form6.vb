@@ -8,6 +8,8 @@ Public Class Form6
     Dim FolderPath As String
     Dim EBnam As String
     Private en As IdrEngine.IEngine
+    ' Set by OCR when a page fails with a system error, so that the run ends without writing.
+    Private ocrerr As Boolean
     Dim args As String
     Dim outstr As String
     Dim nofi2 As Integer
@@ -173,6 +175,7 @@ Public Class Form6
 
         start = Microsoft.VisualBasic.DateAndTime.Timer()
         str3 = ""
+        ocrerr = False
 
         ' Buttons stay hidden during the run because DoEvents below would otherwise let a second
         ' click start another run.
@@ -249,6 +252,10 @@ Public Class Form6
             args = FolderPath & "\" & finame(k)
 
             OCR()
+            If ocrerr Then
+                Me.Button1.Visible = True
+                Exit Sub
+            End If
 
             ' Each CRLF becomes "&&", and two passes turn up to four break characters in a row
             ' into a single "&", e.g. "a&&&&b" to "a&&b" to "a&b".
@@ -306,7 +313,7 @@ Public Class Form6
 
         ' In additional mode the new text and one "ip&" line per new page go to the Text, Index
         ' and Memo files. Otherwise the Text file is replaced, and Index and Memo get entries only
-        ' when there are more images than earlier lines.
+        ' for the images beyond the earlier lines.
         If CheckBox1.Checked = True Then
 
             Dim Sw As New System.IO.StreamWriter(str2, True, System.Text.Encoding.GetEncoding("shift_jis"))
@@ -359,7 +366,7 @@ Public Class Form6
 
                 Dim Sw2b As New System.IO.StreamWriter(FullPathMemo, True, System.Text.Encoding.GetEncoding("shift_jis"))
 
-                For ip = ifirst To k2
+                For ip = it + 1 To k2
 
                     str2c = ip & "&"
 
@@ -541,6 +548,7 @@ Public Class Form6
             MsgBox("必要なDLL等が実行モジュールと同ディレクトリに存在するか確認してください。" & vbLf)
             MsgBox("実行モジュールのディレクトリ：" & msg)
             System.Console.WriteLine(ex)
+            ocrerr = True
 
         Finally
 

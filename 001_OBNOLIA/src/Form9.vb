@@ -90,7 +90,11 @@ Public Class Form9
         Dim c1 As Integer = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
 
         If c1 < 1 Then
-            ListFolderItems(e.Node.FullPath)
+            Try
+                ListFolderItems(e.Node.FullPath)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
 
         Else
             ListBox1.Items.Clear()
@@ -116,6 +120,7 @@ Public Class Form9
         stra = ""
         For Each fo In di.GetDirectories
             stra = stra & fo.Name & "&"
+            If c > UBound(foname) Then ReDim Preserve foname(c)
             foname(c) = fo.Name
 
             c = c + 1
@@ -126,6 +131,7 @@ Public Class Form9
 
         For Each fi In di.GetFiles
             strb = strb & fi.Name & "&"
+            If nofi > UBound(finame) Then ReDim Preserve finame(nofi)
             finame(nofi) = fi.Name
             ListBox1.Items.Add(fi.Name)
             f = InStr(finame(nofi), fs)
@@ -144,7 +150,7 @@ Public Class Form9
                 g = UBound(bcd)
                 EBname = bcd(g)
                 c = 1
-                Orignam = Foldername & "\" & EBname & "_Orig.txt"
+                Orignam = FolderPath & "\" & EBname & "_Orig.txt"
 
                 If File.Exists((Orignam)) = True Then
 
@@ -184,6 +190,7 @@ Public Class Form9
         stra = ""
         For Each fo In di.GetDirectories
             stra = stra & fo.Name & "&"
+            If nofo > UBound(foname) Then ReDim Preserve foname(nofo)
             foname(nofo) = fo.Name
             nofo = nofo + 1
         Next fo
@@ -196,6 +203,7 @@ Public Class Form9
         For Each fi In di.GetFiles
 
             strb = strb & fi.Name & "&"
+            If nofi > UBound(finame) Then ReDim Preserve finame(nofi)
             finame(nofi) = fi.Name
             ListBox1.Items.Add(fi.Name)
             f = InStr(finame(nofi), fs)

@@ -37,6 +37,7 @@ Public Class FolderTreeTests
         Directory.CreateDirectory(dir)
         WriteJpeg(Path.Combine(dir, "scan_1.jpg"), "2020:01:02 03:04:05")
         WritePage(Path.Combine(dir, "scan_2.jpg"), "DejaVu Sans", "no date")
+        File.WriteAllText(Path.Combine(dir, "README"), "")
         Using pdf As New FileStream(Path.Combine(dir, "scan 3.PDF"), FileMode.Create)
             Dim doc As New iTextSharp.text.Document()
             iTextSharp.text.pdf.PdfWriter.GetInstance(doc, pdf)

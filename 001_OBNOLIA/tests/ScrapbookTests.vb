@@ -44,6 +44,10 @@ Public Class ScrapbookTests
         Assert.Equal({"diary_4.jpg"}, Lines(Path.Combine(destination, "spring", "spring_Orig.txt")))
         Clip(destination, "sheet", "cat", library & ",old", "4", ",,,2020,1,1,2020,1,31,0,0")
         Assert.Empty(Lines(Path.Combine(destination, "sheet", "sheet_Orig.txt")))
+        Dim sheet() As String = {"cat", "cat", "cat", "", "", "cat", "cat", "cat"}
+        MakeBook(library, "log", sheet.Length, "L", sheet, sheet.Select(Function(t, i) Xjd(If(i < 3, #1/10/2020#, #1/10/2021#))).ToArray())
+        Clip(destination, "lines", "cat", library & ",log", "4", ",,,2020,1,1,2020,1,31,0,0")
+        Assert.Equal({"log_1.jpg", "log_2.jpg", "log_3.jpg"}, Lines(Path.Combine(destination, "lines", "lines_Orig.txt")))
     End Sub
 
     <Fact>
@@ -67,6 +71,22 @@ Public Class ScrapbookTests
         Assert.Equal("A page 2", File.ReadAllText(Path.Combine(album, "album_2.jpg")))
         Clip(destination, "album", "bird", books)
         Assert.Equal({"1&A Index 1", "2&A Index 2", "3&B Index 1", "4&B Index 2"}, Lines(Path.Combine(album, "album_Index.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub SearchingAgainInOneWindowKeepsItsBooksAndMode()
+        Dim library As String = NewFolder(), destination As String = NewFolder()
+        MakeBook(library, "bookA", 2, "A", {"cat", "dog"})
+        Clip(destination, "album", "cat", library & ",bookA")
+        Dim album As String = Path.Combine(destination, "album")
+        Dim f As New OBNOLIA.Form19 With {.instr1 = "cat", .instr2 = library & ",bookA", .instr3 = "1", .instr4 = ",,,0,0,0,0,0,0,0,0", .instr5 = ""}
+        f.Show()
+        SelectFolder(f.tvFolders, album)
+        f.Button1.PerformClick()
+        File.WriteAllLines(Path.Combine(library, "bookA_Text.txt"), {"1&cat", "2&cat"}, Text.Encoding.GetEncoding("shift_jis"))
+        f.Button1.PerformClick()
+        f.Close()
+        Assert.Equal({"bookA_1.jpg", "bookA_2.jpg"}, Lines(Path.Combine(album, "album_Orig.txt")))
     End Sub
 
     <Fact>
@@ -104,5 +124,12 @@ Public Class ScrapbookTests
             f.Close()
             Assert.Equal(If(mode = "1", {source, "猫と犬"}, {source, "猫とねこ", "猫と犬", "いぬだけ"}), Lines(Path.Combine(destination, "scrap" & mode & ".txt")))
         Next
+        Dim g As New OBNOLIA.Form28 With {.instr1 = "犬 ", .instr2 = source, .instr3 = "2", .instr4 = ""}
+        g.Show()
+        SelectFolder(g.tvFolders, destination)
+        g.TextBox2.Text = "dog"
+        g.Button1.PerformClick()
+        g.Close()
+        Assert.Equal({source, "猫と犬"}, Lines(Path.Combine(destination, "dog.txt")))
     End Sub
 End Class

@@ -19,17 +19,21 @@ Public Class WindowTests
 
         WriteJpeg(Path.Combine(shots, "a_1.jpg"), "2021:05:01 10:00:00")
         WriteJpeg(Path.Combine(shots, "a_2.jpg"), "2020:05:01 10:00:00")
+        WritePage(Path.Combine(shots, "no.date.jpg"), "DejaVu Sans", "no date")
         SelectFolder(f.tvFolders, shots)
         f.TextBox1.Text = "day"
+        f.TextBox3.Text = ""
         f.RadioButton3.Checked = True
         f.Button1.PerformClick()
         f.Close()
         Assert.Equal("2020:05:01 10:00:00", Text.Encoding.ASCII.GetString(New Bitmap(Path.Combine(shots, "day_1.jpg")).GetPropertyItem(306).Value).TrimEnd(ChrW(0)))
+        Assert.True(File.Exists(Path.Combine(shots, "day_3.jpg")))
     End Sub
 
     <Fact>
     Public Sub FolderNamesAreListedChangedAndRestored()
-        Dim dir As String = NewFolder()
+        Dim dir As String = NewFolder(), users As String = Path.Combine(NewFolder(), "Users")
+        Directory.CreateDirectory(users)
         Directory.CreateDirectory(Path.Combine(dir, "a"))
         Directory.CreateDirectory(Path.Combine(dir, "b"))
         Dim list As String = Path.Combine(dir, "list.csv")
@@ -48,6 +52,17 @@ Public Class WindowTests
             Assert.Equal(If(mode Is f.RadioButton2, {"a2", "b2"}, {"a", "b"}),
                          Directory.GetDirectories(dir).Select(Function(d) Path.GetFileName(d)).OrderBy(Function(n) n))
         Next
+        File.WriteAllLines(Path.Combine(dir, "blank.csv"), {"a,a2", ""})
+        SelectFolder(f.tvFolders, dir)
+        f.ListBox1.SelectedItem = "blank.csv"
+        Assert.Contains("変更後のフォルダ名が、ありません。", Messages)
+        File.WriteAllLines(Path.Combine(dir, "empty.csv"), {",x"})
+        f.RadioButton2.Checked = True
+        SelectFolder(f.tvFolders, dir)
+        f.ListBox1.SelectedItem = "empty.csv"
+        Assert.Equal({"ん"}, f.ListBox1.Items.Cast(Of String))
+        SelectFolder(f.tvFolders, users)
+        Assert.Empty(f.ListBox1.Items)
         f.Close()
     End Sub
 
@@ -64,7 +79,16 @@ Public Class WindowTests
         f.Button1.PerformClick()
         f.TextBox.Select(2, 3)
         Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), f.TextBox.SelectionColor.ToArgb())
+        For Each colour As String In {"255 0", "#FFF", "0  0 255"}
+            f.TextBox4.Text = colour
+            f.Button1.PerformClick()
+        Next
+        f.TextBox.Select(2, 3)
+        Assert.Equal(Color.Blue.ToArgb(), f.TextBox.SelectionColor.ToArgb())
         f.Close()
+        Dim none As OBNOLIA.Form12 = Shown(New OBNOLIA.Form12 With {.gsInfo = "3,\tmp\book.pdf,,or", .TextText = f.TextText})
+        Assert.Empty(none.ListBox2.Items)
+        none.Close()
     End Sub
 
     <Fact>
@@ -121,6 +145,10 @@ Public Class WindowTests
         Next
         Assert.Equal("ネコ,ﾈｺ,ねこ@渡辺,渡邊,渡邉", f.strall)
         Assert.Equal(DialogResult.OK, f.DialogResult)
+        Dim name As String = "寿限無寿限無五劫の擦り切れ海砂利水魚の雲来末"
+        Dim g As OBNOLIA.Form23 = Shown(New OBNOLIA.Form23 With {.instr1 = name})
+        g.Close()
+        Assert.Contains(name.Replace("来", "來"), g.CheckedListBox1.Items.Cast(Of String))
     End Sub
 
     <Fact>
