@@ -531,6 +531,7 @@ Public Class Form14
                             End If
                         Loop
                         writeradd.Close()
+                        readeradd.Close()
                     End If
                 End If
                 ic5 = 1
@@ -637,6 +638,8 @@ Public Class Form14
 
                     Loop
                     readerIndex.Close()
+                    readerkaiset.Close()
+                    readerMemo.Close()
                 End If
             End If
         Next ic4

@@ -145,7 +145,7 @@ Partial Class Form20
         '
         'Button2
         '
-        Me.Button2.AccessibleRole = System.Windows.Forms.AccessibleRole.ScrollBar
+        Me.Button2.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.Button2.BackColor = System.Drawing.Color.WhiteSmoke
         Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button2.Location = New System.Drawing.Point(65, 626)
