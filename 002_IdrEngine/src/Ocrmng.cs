@@ -48,7 +48,7 @@ internal class Ocrmng
     /// IDRColorTableColCS, IDRColorCellCharRecogCS and IDRFreeTableInfCS.
     /// </summary>
     [System.Runtime.InteropServices.DllImport("ocrmng.DLL", EntryPoint = "IDRColorTableStructureRecogCS")]
-    public static extern int IDRColorTableStructureRecogCS(ref int m_nNumOfRow, ref System.UInt64 phTable, ref IdrEngine.CSRect rect);
+    public static extern int IDRColorTableStructureRecogCS(ref int numOfRow, ref System.UInt64 phTable, ref IdrEngine.CSRect rect);
 
     /// <summary>
     /// row must lie within the count returned by IDRColorTableStructureRecogCS for the same hTable.
@@ -70,16 +70,16 @@ internal class Ocrmng
     /// IDRCreateRecogNextCS call takes to move on.
     /// </summary>
     [System.Runtime.InteropServices.DllImport("ocrmng.DLL", EntryPoint = "IDRCreateRecogCS")]
-    public static extern int IDRCreateRecogCS(ref Ocrmng.CSCandInf rect, System.UInt64 hThis);
+    public static extern int IDRCreateRecogCS(ref Ocrmng.CSCandInf cand, System.UInt64 hThis);
     [System.Runtime.InteropServices.DllImport("ocrmng.DLL", EntryPoint = "IDRCreateRecogNextCS")]
-    public static extern int IDRCreateRecogNextCS(ref Ocrmng.CSCandInf rect, System.UInt64 hThis);
+    public static extern int IDRCreateRecogNextCS(ref Ocrmng.CSCandInf cand, System.UInt64 hThis);
 
     /// <summary>
     /// n selects which alternative code is read for one candidate. The result comes back through
     /// the CharCand ref.
     /// </summary>
     [System.Runtime.InteropServices.DllImport("ocrmng.DLL", EntryPoint = "IDRGetnThNominieeCS")]
-    public static extern int IDRGetnThNominieeCS(ref IdrEngine.CharCand rect, System.UInt64 hThis, int n);
+    public static extern int IDRGetnThNominieeCS(ref IdrEngine.CharCand cand, System.UInt64 hThis, int n);
     [System.Runtime.InteropServices.DllImport("ocrmng.DLL", EntryPoint = "IDRCharUserCHANGE")]
     public static extern int IDRCharUserCHANGE(string strDic);
 

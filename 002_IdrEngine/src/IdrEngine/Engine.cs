@@ -170,12 +170,12 @@ namespace IdrEngine
 			// Get the HBITMAP out of the Bitmap object.
 			IntPtr hBitmap = bmp.GetHbitmap();
 			IntPtr hDC = User32.GetDC(IntPtr.Zero);
-			IntPtr MemoryDC = User32.CreateCompatibleDC(hDC);
+			IntPtr memoryDC = User32.CreateCompatibleDC(hDC);
 			// The screen DC is only needed to create the compatible memory DC, so it is released
 			// at once.
 			User32.ReleaseDC(IntPtr.Zero, hDC);
 
-			IntPtr hof = User32.SelectObject(MemoryDC, hBitmap);
+			IntPtr oldBitmap = User32.SelectObject(memoryDC, hBitmap);
 
 			// Copy the bitmap data into the provided BitmapData object.
 			IntPtr pBitmapInfo = IntPtr.Zero;
@@ -184,21 +184,21 @@ namespace IdrEngine
 			{
 				int iTotalSize = 0;
 
-				int hr = Marshal.SizeOf(typeof(User32.BitmapInfoHeader));
+				int headerSize = Marshal.SizeOf(typeof(User32.BitmapInfoHeader));
                 
 				User32.BitmapInfoHeader bi = new User32.BitmapInfoHeader();
-				bi.Size = hr;
+				bi.Size = headerSize;
 				bi.BitCount = 0;
 				// With BitCount set to 0 and no bits buffer, GetDIBits only fills bi with the
 				// bitmap's format and image size. The pixels are fetched by the second call below.
-				int scanLines = User32.GetDIBits(MemoryDC, hBitmap,0, 0, IntPtr.Zero, new IntPtr(&bi), User32.ColorTableType.Rgb);
+				int scanLines = User32.GetDIBits(memoryDC, hBitmap,0, 0, IntPtr.Zero, new IntPtr(&bi), User32.ColorTableType.Rgb);
 
 				// カラーテーブルがあるかもしれないので取得する
 				int iColorTableEntries = (int)bi.ColorTableUsed;
 				int iColorTableSize = Marshal.SizeOf(typeof(User32.RgbQuad)) * iColorTableEntries;
 
 				// 全データ量を求める
-				iTotalSize = hr + iColorTableSize + bi.SizeImage;
+				iTotalSize = headerSize + iColorTableSize + bi.SizeImage;
 
 				// 圧縮データ保護
 				if (bi.Compression == User32.BI_BITFIELDS)
@@ -214,8 +214,8 @@ namespace IdrEngine
 				// カラーテーブルの取得
 				if (iColorTableEntries > 0) 
 				{
-					User32.GetDIBColorTable(MemoryDC, 0, iColorTableEntries,
-						new IntPtr((byte*)pBitmapInfo.ToPointer() + hr));
+					User32.GetDIBColorTable(memoryDC, 0, iColorTableEntries,
+						new IntPtr((byte*)pBitmapInfo.ToPointer() + headerSize));
 				}
 
 				// 画像データの取得
@@ -223,18 +223,18 @@ namespace IdrEngine
 				{
 					User32.BitmapInfoHeader* pInfo = (User32.BitmapInfoHeader*)pBitmapInfo.ToPointer();
 					*pInfo = bi;
-					// Pixels go after the header and colour table, at offset hr + iColorTableSize.
+					// Pixels go after the header and colour table, at offset headerSize + iColorTableSize.
 					// The filled header is copied in first because GetDIBits reads the format from
 					// it.
-					User32.GetDIBits(MemoryDC, hBitmap, 0, pInfo->Height, new IntPtr((byte*)pBitmapInfo.ToPointer() + hr + iColorTableSize), pBitmapInfo, User32.ColorTableType.Rgb);
+					User32.GetDIBits(memoryDC, hBitmap, 0, pInfo->Height, new IntPtr((byte*)pBitmapInfo.ToPointer() + headerSize + iColorTableSize), pBitmapInfo, User32.ColorTableType.Rgb);
                     
 				}
 
 				// Resolutions are truncated to int. For example, 299.9 dpi becomes 299.
-				int rret = Ocrmng.IDRSetImageCS(pBitmapInfo,(int)bmp.HorizontalResolution, (int)bmp.VerticalResolution);
-				if(rret != ErrorCode.IDR_SUCCESS)
+				int ret = Ocrmng.IDRSetImageCS(pBitmapInfo,(int)bmp.HorizontalResolution, (int)bmp.VerticalResolution);
+				if(ret != ErrorCode.IDR_SUCCESS)
 				{
-					throw new IDRException(rret,"SetBmp");
+					throw new IDRException(ret,"SetBmp");
 				}
 			}
 			finally
@@ -248,8 +248,8 @@ namespace IdrEngine
 				}
 				// The original object must be selected back before the DC is deleted. A bitmap
 				// cannot be deleted while it is still selected into a DC.
-				User32.SelectObject(MemoryDC, hof);
-				User32.DeleteDC(MemoryDC);
+				User32.SelectObject(memoryDC, oldBitmap);
+				User32.DeleteDC(memoryDC);
 				// GetHbitmap creates a new GDI bitmap owned by this method, so it is deleted here
 				// on every path.
 				User32.DeleteObject(hBitmap);
@@ -298,15 +298,15 @@ namespace IdrEngine
 			// Calls that transform the image hold this lock. It is released on both the error and
 			// success paths before returning or throwing.
 			System.Threading.Monitor.Enter(this);
-			double sloap = 0.0;
-			int ret = Ocrmng.IDRSlopeImageAutoCS(ref sloap);
+			double slope = 0.0;
+			int ret = Ocrmng.IDRSlopeImageAutoCS(ref slope);
 			if(ret != ErrorCode.IDR_SUCCESS)
 			{
 				System.Threading.Monitor.Exit(this);
 				throw new IDRException(ret, "AutoSkew");
 			}
 			System.Threading.Monitor.Exit(this);
-			return sloap;
+			return slope;
 		}
 
 		/// <summary>
@@ -404,13 +404,13 @@ namespace IdrEngine
             else
             {
                 // A null rect is sent to the engine as an all-zero rectangle.
-                csrect.left = (int)0;
-                csrect.top = (int)0;
-                csrect.width = (int)0;
-                csrect.height = (int)0;
+                csrect.left = 0;
+                csrect.top = 0;
+                csrect.width = 0;
+                csrect.height = 0;
             }
             
-            int ret = Ocrmng.IDRColorLayoutRecogCS(ref csrect, layoutmode.GetHashCode());
+            int ret = Ocrmng.IDRColorLayoutRecogCS(ref csrect, (int)layoutmode);
             if (ret != ErrorCode.IDR_SUCCESS)
             {
                 throw new IDRException(ret, "RecogLayout");
@@ -603,13 +603,13 @@ namespace IdrEngine
 			Ocrmng.IDR_MODE mode = new Ocrmng.IDR_MODE();
 			Ocrmng.IDRGetProcModeCS(ref mode);
 			//処理モード
-			mode.speedMode = (m_bSpeedMode) ? (byte)1 : (byte)0;
+			mode.speedMode = (m_bSpeedMode) ? 1 : 0;
 			//斜体文字認識
-			mode.italic = (m_bItalic) ? (byte)1 : (byte)0;
+			mode.italic = (m_bItalic) ? 1 : 0;
 			//ルビ除去
-			mode.ruby =  (m_bRuby) ? (byte)1 : (byte)0;
+			mode.ruby =  (m_bRuby) ? 1 : 0;
 			//低解像度変形認識
-			mode.lowResolution = (m_bLowResolution) ? (byte)1 : (byte)0;
+			mode.lowResolution = (m_bLowResolution) ? 1 : 0;
 			//アンダーライン除去処理
 			mode.cancelLine = (m_bCancelLine) ? (byte)1 : (byte)0;
 			Ocrmng.IDRSetProcModeCS(ref mode);
@@ -879,7 +879,7 @@ namespace IdrEngine
 			}
 			#endregion
 
-			#region class ReigonTbl
+			#region class RegionTbl
 			public class RegionTbl : Region, ICellRegion
 			{
 				public RegionTbl(UInt64 recog, IDRRect rect, CharDirection direction, int cls, ref string uc) : 
@@ -927,7 +927,7 @@ namespace IdrEngine
 				m_nNumOfCol = 1;
 				m_Category = category;
 				m_Direction = direction;
-				m_Class = 0xFFF0;
+				m_Class = (int)CharClass.CHAR_CLASS_ALL;
 				m_UserChar = "";
 			}
 
@@ -938,7 +938,7 @@ namespace IdrEngine
 				m_nNumOfCol = 1;
 				m_Category = category;
 				m_Direction = direction;
-				m_Class = 0xFFF0;
+				m_Class = (int)CharClass.CHAR_CLASS_ALL;
 				m_UserChar = "";
 			}
 
@@ -973,7 +973,7 @@ namespace IdrEngine
 				set
 				{
 					// The low 4 bits are always cleared. For example, 0x1234 is stored as 0x1230.
-					m_Class = value & 0xFFF0;
+					m_Class = value & (int)CharClass.CHAR_CLASS_ALL;
 				}
 			}
 			public string UserChar
@@ -1044,8 +1044,7 @@ namespace IdrEngine
 			{
 				get
 				{
-					CharDirection dir = Direction;
-					switch(dir)
+					switch(Direction)
 					{
 						case CharDirection.IDR_VIRTIAL:
 							return "縦書き文字";
@@ -1235,7 +1234,7 @@ namespace IdrEngine
 				// arguments say.
 				base.m_Category = RegionType.TY_CHAR_HAND;
 				base.m_Direction = CharDirection.IDR_HORIZONTAL;
-				base.m_Class = 0xFF00;
+				base.m_Class = (int)HandCharClass.CHAR_CLASS_ALL;
 			}
 
             public LayoutHand(ref CSRect rect, RegionType category, CharDirection direction) : 
@@ -1243,7 +1242,7 @@ namespace IdrEngine
 			{
 				base.m_Category = RegionType.TY_CHAR_HAND;
 				base.m_Direction = CharDirection.IDR_HORIZONTAL;
-				base.m_Class = 0xFF00;
+				base.m_Class = (int)HandCharClass.CHAR_CLASS_ALL;
 			}
             
 			public override int Class
@@ -1257,7 +1256,7 @@ namespace IdrEngine
 				{
 					// Handwriting keeps only the high byte. For example, 0x1234 is stored as
 					// 0x1200.
-					m_Class = value & 0xFF00;
+					m_Class = value & (int)HandCharClass.CHAR_CLASS_ALL;
 				}
 			}
 
@@ -1278,7 +1277,7 @@ namespace IdrEngine
 					rect.height = (short)Height;
 					// Recognition runs immediately on access, unlike Layout, which defers it to
 					// CandTop.
-					int ret = Ocrmng.IDRColorOneLineHandRecogCS(ref hRecog, ref rect, (int)m_Class, m_UserChar);
+					int ret = Ocrmng.IDRColorOneLineHandRecogCS(ref hRecog, ref rect, m_Class, m_UserChar);
 					if(ret != ErrorCode.IDR_SUCCESS)
 					{
 						throw new IDRException(ret, "LayoutHand.[]1");

@@ -73,8 +73,7 @@ namespace IdrEngine
             {
                 // A fresh struct is built on every get, so editing the returned value changes
                 // neither the engine nor m_mode.
-                ProcMode mode;
-                mode = new ProcMode();
+                ProcMode mode = new ProcMode();
                 Ocrmng.IDR_MODE temp = new Ocrmng.IDR_MODE();
                 // Asks the native side for its built-in defaults. These are not necessarily the
                 // mode currently in force.
