@@ -47,8 +47,6 @@ Public Class Form19
     ''' filters from instr4.
     ''' </summary>
     Private Sub Form19_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Form17 As New Form19
-
         Dim Linea() As String
         'Key word configuration
         Dim i, k, kc1, kc2, noi3 As Integer
@@ -88,7 +86,7 @@ Public Class Form19
                         ' start three characters after "ab" starts, leaving one arbitrary
                         ' character between them. Each extra "&" adds one, and the middle parts of
                         ' "a&b&c" are ignored.
-                        noab(j) = CInt(keyw4(0).Length + noi3)
+                        noab(j) = keyw4(0).Length + noi3
                     End If
                 Next
             End If
@@ -535,7 +533,7 @@ Public Class Form19
                     If noi3 > 0 Then
                         keya(j) = keyw4(0)
                         keyb(j) = keyw4(noi3)
-                        noab(j) = CInt(keyw4(0).Length + noi3)
+                        noab(j) = keyw4(0).Length + noi3
                     End If
                 Next
             End If

@@ -38,8 +38,8 @@ Public Class FileSorter
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
         Dim item1 As String
         Dim item2 As String
-        Dim strDigitX As Long
-        Dim strDigitY As Long
+        Dim digitX As Long
+        Dim digitY As Long
         Dim intRemove As Integer
 
         'Prepare a listViewItem for comparison
@@ -66,24 +66,24 @@ Public Class FileSorter
         'Remove the trailing " KB" so we can just compare numbers
         If item1 = "" Then
             ' Empty cells count as -1, so they come before "0 KB" when ascending.
-            strDigitX = -1
+            digitX = -1
         Else
             ' Text that is not numeric after trimming makes CLng throw.
-            strDigitX = CLng(Left(item1, Len(item1) - intRemove))
+            digitX = CLng(Left(item1, Len(item1) - intRemove))
         End If
 
         'Remove the trailing " KB" so we can just compare numbers
         If item2 = "" Then
-            strDigitY = -1
+            digitY = -1
         Else
-            strDigitY = CLng(Left(item2, Len(item2) - intRemove))
+            digitY = CLng(Left(item2, Len(item2) - intRemove))
         End If
 
         'Compare the short numbers instead of the full Strings
         If Me.SortOrder = Windows.Forms.SortOrder.Ascending Then
-            Return System.Collections.Comparer.Default.Compare(strDigitX, strDigitY)
+            Return System.Collections.Comparer.Default.Compare(digitX, digitY)
         Else
-            Return System.Collections.Comparer.Default.Compare(strDigitY, strDigitX)
+            Return System.Collections.Comparer.Default.Compare(digitY, digitX)
         End If
     End Function
 

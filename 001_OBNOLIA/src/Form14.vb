@@ -40,7 +40,6 @@ Public Class Form14
     Private EBnam As String
     Private pPath As String
     Private Sub Form14_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim newForm As New Form14
         istep = 1
         Button1.Visible = True
         Label4.Visible = True

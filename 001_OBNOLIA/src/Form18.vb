@@ -67,7 +67,6 @@ Public Class Form18
     Dim jc1 As Integer
 
     Private Sub Form18_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Form18 As New Form18
         Button2.SetBounds(650, 127, 100, 45)
         Button1.SetBounds(230, 127, 100, 45)
         Button1.Visible = False
@@ -796,7 +795,7 @@ Public Class Form18
         '項目の背景を描画する
         e.DrawBackground()
 
-        itemname = CType(ListBox1.GetItemText(ListBox1.Items(e.Index)), String)
+        itemname = ListBox1.GetItemText(ListBox1.Items(e.Index))
         selban = Mid(itemname, 1, 1)
         If selban = "ん" Then
             b = Brushes.Red
@@ -825,7 +824,7 @@ Public Class Form18
         '項目の背景を描画する
         e.DrawBackground()
 
-        itemname = CType(ListBox2.GetItemText(ListBox2.Items(e.Index)), String)
+        itemname = ListBox2.GetItemText(ListBox2.Items(e.Index))
         selban = Mid(itemname, 1, 1)
         If selban = "ん" Then
             b = Brushes.Red

@@ -71,8 +71,6 @@ Public Class Form22
 
     Private Sub Form22_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim form22b As New Form22()
-
         Button1.Visible = True
         Button3.Visible = False
 

@@ -56,7 +56,7 @@ Public Class Form24
     Private newfnam(20000) As String
     Private strItems(10) As String
     Private indexfile As String  'インデックスファイルの名
-    Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form24_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ShowDriveNodes()
         Label5.Visible = False
         Label7.Visible = False
@@ -578,9 +578,9 @@ Public Class Form24
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim Form7 As New Form6
-        Form7.gsInfo = selectfo
-        Form7.Show()
+        Dim Form6 As New Form6
+        Form6.gsInfo = selectfo
+        Form6.Show()
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
@@ -788,13 +788,13 @@ Public Class Form24
     End Sub
 
     Private Sub 書籍フォルダーの追加ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 書籍フォルダーの追加ToolStripMenuItem.Click
-        Dim Form16 As New Form14
-        Form16.Show()
+        Dim Form14 As New Form14
+        Form14.Show()
     End Sub
 
     Private Sub ＯＣＲ情報の取り込みToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ＯＣＲ情報の取り込みToolStripMenuItem.Click
 
-        Dim Form7 As New Form6
+        Dim Form6 As New Form6
         Dim stridx() As String
         ' stridx(0) is the index file name up to its first "_", used as the document name in
         ' "name_i".
@@ -831,7 +831,7 @@ Public Class Form24
         Next
         If strtype = "" OrElse strtype.StartsWith(",") Then strtype = (i - 1).ToString() + strtype
         ' gsInfo is "folder,document name,count,pages...".
-        Form7.gsInfo = selectfo & "," & TextBox1.Text + "," + strtype
-        Form7.Show()
+        Form6.gsInfo = selectfo & "," & TextBox1.Text + "," + strtype
+        Form6.Show()
     End Sub
 End Class

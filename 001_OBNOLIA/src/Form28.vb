@@ -26,7 +26,6 @@ Public Class Form28
     Private kc2 As Integer
     Private kc3 As Integer
     Private Sub Form28_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim form28a As New Form28
         Dim i As Integer
         Dim ji As Integer
         Dim j As Integer
